@@ -1,0 +1,55 @@
+Public Class hgExBindingSource
+    Inherits BindingSource
+
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Public Sub New(ByVal container As System.ComponentModel.IContainer)
+        ' MyClass.New runs this class's parameterless constructor, so InitializeComponent runs
+        ' before the instance joins the container.
+        MyClass.New()
+        If container IsNot Nothing Then container.Add(Me)
+    End Sub
+
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+    End Sub
+
+    ''' <summary>
+    ''' This overload skips InitializeComponent, leaving components Nothing; Dispose allows for
+    ''' that.
+    ''' </summary>
+    Public Sub New(ByVal dataSource As Object, ByVal dataMember As String)
+        MyBase.New(dataSource, dataMember)
+    End Sub
+
+    Private _isCurrentDirtyFlag As Boolean = False
+    Public Property IsCurrentDirty() As Boolean
+        Get
+            Return _isCurrentDirtyFlag
+        End Get
+        Set(ByVal value As Boolean)
+            ' SetCurrentDirty fires only on a change from False to True; setting True again or
+            ' clearing raises nothing.
+            If _isCurrentDirtyFlag <> value Then
+                _isCurrentDirtyFlag = value
+                If value = True Then OnSetCurrentDirty(New EventArgs)
+            End If
+        End Set
+    End Property
+    Public Event SetCurrentDirty(ByVal sender As Object, ByVal e As EventArgs)
+    Protected Overridable Sub OnSetCurrentDirty(ByVal e As EventArgs)
+        RaiseEvent SetCurrentDirty(Me, e)
+    End Sub
+
+    Private _autoSaveFlag As Boolean
+    Public Property AutoSave() As Boolean
+        Get
+            Return _autoSaveFlag
+        End Get
+        Set(ByVal value As Boolean)
+            _autoSaveFlag = value
+        End Set
+    End Property
+
+End Class
