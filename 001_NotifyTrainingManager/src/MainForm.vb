@@ -100,6 +100,7 @@ Public Class MainForm
         Else
             EnableToolStripMenuItem.Text = Language.GetSingleTonInstance().GetDisplayText("000037")
             tmrNotification.Enabled = False
+            niNotification.Icon = My.Resources.TM4_tray_notification
         End If
 
         GetNotifications()
@@ -261,7 +262,7 @@ Public Class MainForm
             Utilities.LogAndDisplayDetailedErrorDestiption(ex)
         Finally
             SetNotifyText(Language.GetSingleTonInstance().GetDisplayText("000011"))
-            SetNotifyIcon(My.Resources.TM4_tray)
+            SetNotifyIcon(If(My.Settings.Enabled, My.Resources.TM4_tray, My.Resources.TM4_tray_notification))
         End Try
     End Sub
 

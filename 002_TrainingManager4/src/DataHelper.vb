@@ -17,7 +17,7 @@ Public Class DataHelper
 	Private ReadOnly Property ConnectionStatus() As String
 		Get
 			Dim connInfo As New ConnectionInfo()
-			Dim dblocation As String = connInfo.Item(_connectionString)
+			Dim dblocation As String = connInfo.GetFileNameFromConnectionString(_connectionString)
 			If Not File.Exists(dblocation) Then
 				MessageBox.Show(Language.GetSingleTonInstance.GetDisplayText("000483"), Language.GetSingleTonInstance.GetDisplayText("000482"), MessageBoxButtons.OK)
 
@@ -373,7 +373,7 @@ Public Class DataHelper
 	''' <summary>
 	''' params must not be Nothing, because the loop below iterates it without a check.
 	''' </summary>
-	Public Function ExecuteNonQuery(ByVal sql As String, ByVal params() As OleDbParameter) As Integer
+	Public Function ExecuteNonQuery(ByVal sql As String, ByVal ParamArray params() As OleDbParameter) As Integer
 		Dim rtn As Integer
 		Using myConnection As New OleDbConnection(ConnectionStatus)
 			Using mycommand As New OleDbCommand(sql, myConnection)
@@ -433,7 +433,7 @@ Public Class DataHelper
 
 	End Function
 
-	Public Function ExecuteInsertQuery(ByVal sql As String, ByVal params() As OleDbParameter) As Integer
+	Public Function ExecuteInsertQuery(ByVal sql As String, ByVal ParamArray params() As OleDbParameter) As Integer
 		Using cmd As New OleDbCommand()
 			cmd.CommandType = System.Data.CommandType.Text
 			cmd.CommandText = sql

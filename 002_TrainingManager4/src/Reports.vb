@@ -124,8 +124,8 @@ Public Class Reports
             Dim subRptFieldYcoordinate As Single = 0.062
             Dim subRptFieldXcoordinate As Single = 0
 
-            Dim rptSheet() As String = System.Windows.Forms.Application.ExecutablePath.Split(CChar("\"))
-            Dim rptLocation As String = String.Join("\\", rptSheet, 0, rptSheet.Length - 1) & "\\"
+            Dim rptSheet() As String = System.Windows.Forms.Application.ExecutablePath.Split(Path.DirectorySeparatorChar)
+            Dim rptLocation As String = String.Join(Path.DirectorySeparatorChar, rptSheet, 0, rptSheet.Length - 1) & "\\"
             Dim rpt As New DataDynamics.ActiveReports.ActiveReport()
 
             Using reader As XmlReader = XmlReader.Create(String.Format("{0}Reports\{1}", rptLocation, reportName))
@@ -567,8 +567,8 @@ Public Class Reports
     ''' </summary>
     Friend Sub RunTrainingExpirationReport(ByVal rptName As String, ByVal ds As DataSet, ByVal Fields As List(Of FieldInfo))
         Try
-            Dim rptSheet() As String = System.Windows.Forms.Application.ExecutablePath.Split(CChar("\"))
-            Dim rptLocation As String = String.Join("\\", rptSheet, 0, rptSheet.Length - 1) & "\\"
+            Dim rptSheet() As String = System.Windows.Forms.Application.ExecutablePath.Split(Path.DirectorySeparatorChar)
+            Dim rptLocation As String = String.Join(Path.DirectorySeparatorChar, rptSheet, 0, rptSheet.Length - 1) & "\\"
             Dim rpt As DataDynamics.ActiveReports.ActiveReport
             rpt = New DataDynamics.ActiveReports.ActiveReport
             Using reader As XmlReader = XmlReader.Create(String.Format("{0}Reports\{1}", rptLocation, rptName))
@@ -1058,8 +1058,8 @@ Public Class Reports
             Dim isFieldAvailable As Boolean
             Dim fieldLabel As String
             Dim rptSub As DataDynamics.ActiveReports.ActiveReport = Nothing
-            Dim rptSheet() As String = System.Windows.Forms.Application.ExecutablePath.Split(CChar("\"))
-            Dim rptLocation As String = String.Join("\\", rptSheet, 0, rptSheet.Length - 1) & "\\"
+            Dim rptSheet() As String = System.Windows.Forms.Application.ExecutablePath.Split(Path.DirectorySeparatorChar)
+            Dim rptLocation As String = String.Join(Path.DirectorySeparatorChar, rptSheet, 0, rptSheet.Length - 1) & "\\"
             Dim dsSubReport As OleDBDataSource
             Dim sb As StringBuilder
 
@@ -1330,8 +1330,8 @@ Public Class Reports
             Dim chb As DataDynamics.ActiveReports.CheckBox
 
 
-            Dim rptSheet() As String = System.Windows.Forms.Application.ExecutablePath.Split(CChar("\"))
-            Dim rptLocation As String = String.Join("\\", rptSheet, 0, rptSheet.Length - 1) & "\\"
+            Dim rptSheet() As String = System.Windows.Forms.Application.ExecutablePath.Split(Path.DirectorySeparatorChar)
+            Dim rptLocation As String = String.Join(Path.DirectorySeparatorChar, rptSheet, 0, rptSheet.Length - 1) & "\\"
 
 
             Using reader As XmlReader = XmlReader.Create(String.Format("{0}Reports\{1}", rptLocation, reportName))
@@ -1352,7 +1352,9 @@ Public Class Reports
             If fieldCount > 8 Then
                 fieldCount = 8
             End If
-            Dim dc As DataGridViewColumn = fieldsTobeDisplayedInReport.Columns.GetFirstColumn(DataGridViewElementStates.Displayed)
+            ' The displayed columns in display order (Mono's GetFirstColumn/GetNextColumn return Nothing).
+            Dim displayedColumns As List(Of DataGridViewColumn) = fieldsTobeDisplayedInReport.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Displayed).OrderBy(Function(c) c.DisplayIndex).ToList()
+            Dim dc As DataGridViewColumn = displayedColumns.FirstOrDefault()
             While Not (dc Is Nothing)
                 If pageFieldCount > 8 Then Exit While
                 If dc.Visible Then
@@ -1409,7 +1411,7 @@ Public Class Reports
                     ' width.
                     axisTobeIncrement += GetProperSpacerSizing(fieldCount, DataDynamics.ActiveReports.Document.PageOrientation.Landscape)
                 End If
-                dc = fieldsTobeDisplayedInReport.Columns.GetNextColumn(dc, DataGridViewElementStates.Displayed, DataGridViewElementStates.None)
+                dc = displayedColumns.ElementAtOrDefault(displayedColumns.IndexOf(dc) + 1)
                 pageFieldCount += 1
             End While
 

@@ -15,10 +15,10 @@ Public Class StatusView
         EnableDisableControlsAsPerValidation(True)
 
         Dim sortColumn As String = String.Empty
-        Dim sortOrder As Microsoft.Reporting.WinForms.SortOrder = Me.gridViewStatus.SortOrder
+        Dim sortOrder As System.Windows.Forms.SortOrder = Me.gridViewStatus.SortOrder
         ' An unsorted grid is printed in ascending order.
-        If sortOrder = Microsoft.Reporting.WinForms.SortOrder.None Then
-            sortOrder = Microsoft.Reporting.WinForms.SortOrder.Ascending
+        If sortOrder = System.Windows.Forms.SortOrder.None Then
+            sortOrder = System.Windows.Forms.SortOrder.Ascending
         End If
 
         If Not IsNothing(Me.gridViewStatus.SortedColumn) Then

@@ -463,6 +463,9 @@ Partial Public Class ViewBase
                 If ds.Tables.Count > 0 Then
                     ViewBindingSource.DataMember = ds.Tables(0).TableName
                 End If
+                ' Binding the grid anew makes it build columns for the list (Mono builds them only then).
+                ViewGridView.DataSource = Nothing
+                ViewGridView.DataSource = ViewBindingSource
 
 
                 Dim fields As Dictionary(Of String, FieldInfo) = GetViewDataBase.GetAllFields
@@ -907,14 +910,16 @@ Partial Public Class ViewBase
         Dim lst As New List(Of FieldInfo)
 
         Dim col As DataGridViewColumn
-        col = GridControl.Columns.GetFirstColumn(DataGridViewElementStates.Visible)
+        ' The visible columns in display order (Mono's GetFirstColumn/GetNextColumn return Nothing).
+        Dim visibleColumns As List(Of DataGridViewColumn) = GridControl.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).OrderBy(Function(c) c.DisplayIndex).ToList()
+        col = visibleColumns.FirstOrDefault()
         Do Until col Is Nothing
 
             If col.Visible = True Then
                 'Find the field details
                 lst.Add(GetFieldInfoFromList(fields, col.Name))
             End If
-            col = GridControl.Columns.GetNextColumn(col, DataGridViewElementStates.Visible, DataGridViewElementStates.None)
+            col = visibleColumns.ElementAtOrDefault(visibleColumns.IndexOf(col) + 1)
         Loop
         Return lst
 

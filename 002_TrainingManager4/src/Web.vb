@@ -24,9 +24,9 @@ Public Class Web
         Dim activation_string As String = String.Empty
         Try
             If (blnActivate) Then
-                activation_string = activater.Activate(productKey, emailAddress, Activating_Product, Version(), machineName.ToLower)
+                activation_string = activater.Activate(productKey, emailAddress, Activating_Product, MyGlobals.Version(), machineName.ToLower)
             Else
-                activation_string = activater.Deactivate(productKey, emailAddress, Activating_Product, Version(), machineName.ToLower)
+                activation_string = activater.Deactivate(productKey, emailAddress, Activating_Product, MyGlobals.Version(), machineName.ToLower)
             End If
         Catch ex As Exception
             If (blnActivate) Then

@@ -1,7 +1,7 @@
 Public Class frmAddTrainingEvent
 
     Friend Sub Initialize()
-        LoadCombo(Me.comboTrainings, Training)
+        LoadCombo(Me.comboTrainings, MyGlobals.Training)
         EnableControls()
     End Sub
     Private Sub EnableControls()

@@ -34,6 +34,7 @@ Partial Class frmNewCustomColumn
         Me.optionDate = New System.Windows.Forms.RadioButton
         Me.optionMemo = New System.Windows.Forms.RadioButton
         Me.optionText = New System.Windows.Forms.RadioButton
+        Me.optionYesNo = New System.Windows.Forms.RadioButton
         Me.Panel1.SuspendLayout()
         Me.SuspendLayout()
         '
@@ -169,6 +170,15 @@ Partial Class frmNewCustomColumn
         Me.optionText.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageBeforeText
         Me.optionText.UseVisualStyleBackColor = True
         '
+        'optionYesNo
+        '
+        Me.optionYesNo.Location = New System.Drawing.Point(160, 260)
+        Me.optionYesNo.Name = "optionYesNo"
+        Me.optionYesNo.Size = New System.Drawing.Size(263, 24)
+        Me.optionYesNo.TabIndex = 14
+        Me.optionYesNo.Text = "Yes/No (check box)"
+        Me.optionYesNo.UseVisualStyleBackColor = True
+        '
         'frmNewCustomColumn
         '
         Me.AcceptButton = Me.btnOK
@@ -176,7 +186,7 @@ Partial Class frmNewCustomColumn
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.Color.White
         Me.CancelButton = Me.btnCancel
-        Me.ClientSize = New System.Drawing.Size(489, 299)
+        Me.ClientSize = New System.Drawing.Size(489, 329)
         Me.Controls.Add(Me.Panel1)
         Me.Controls.Add(Me.Label3)
         Me.Controls.Add(Me.optionComboBox)
@@ -184,6 +194,7 @@ Partial Class frmNewCustomColumn
         Me.Controls.Add(Me.optionDate)
         Me.Controls.Add(Me.optionMemo)
         Me.Controls.Add(Me.optionText)
+        Me.Controls.Add(Me.optionYesNo)
         Me.Controls.Add(Me.txtFieldName)
         Me.Controls.Add(Me.DialogBoxHeadingControl1)
         Me.Controls.Add(Me.Label1)
@@ -201,6 +212,7 @@ Partial Class frmNewCustomColumn
     Friend WithEvents optionDate As System.Windows.Forms.RadioButton
     Friend WithEvents optionNumeric As System.Windows.Forms.RadioButton
     Friend WithEvents optionComboBox As System.Windows.Forms.RadioButton
+    Friend WithEvents optionYesNo As System.Windows.Forms.RadioButton
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
     Friend WithEvents btnCancel As System.Windows.Forms.Button

@@ -59,7 +59,7 @@ Public Class frmNewCustomColumn
             If optionDate.Checked Then Return Customization.FieldType.DateTime
             If optionMemo.Checked Then Return Customization.FieldType.Memo
             If optionNumeric.Checked Then Return Customization.FieldType.Numeric
-            If optionNumeric.Checked Then Return Customization.FieldType.YesNo
+            If optionYesNo.Checked Then Return Customization.FieldType.YesNo
             Return Customization.FieldType.Text
         End Get
     End Property

@@ -145,7 +145,7 @@ Public Class frmQueryDetails
         Dim queriedData As DataSet = _viewData.GetQueriedData(0, 0, New List(Of String))
 
         '### get fields ###
-        Dim rdlFields As New List(Of Rdl.RdlFieldInfo)
+        Dim rdlFields As New List(Of FieldInfo)
         Dim fieldList As New List(Of FieldInfo)
 
         For Each entry As KeyValuePair(Of String, FieldInfo) In _viewData.GetAllFields
