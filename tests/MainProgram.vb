@@ -1,4 +1,4 @@
-' New MainProgram: default settings, Db = fresh copy of the template (saved as DatabasePath); S = settings; Start(answers...) shows frmMain as the program starts it (trial prompt answered Continue, then answers) and returns Seen; Main, View, Record, Item(name), Click(name, answers...); Dispose closes it.
+' New MainProgram: default settings, Db = fresh copy of the template (saved as DatabasePath); S = settings; Sql(text) runs SQL on Db (sqlite3); Start(answers...) shows frmMain as the program starts it (trial prompt answered Continue, then answers) and returns Seen; Main, View, Record, Item(name), Click(name, answers...); Dispose closes it.
 Imports System.IO
 Imports Training_Manager_4
 
@@ -36,6 +36,12 @@ Public Class MainProgram
         Return Seen
     End Function
 
+    Public Sub Sql(text As String)
+        Using p = Process.Start(New ProcessStartInfo("sqlite3", """" & Db & """ """ & text & """") With {.UseShellExecute = False})
+            p.WaitForExit()
+        End Using
+    End Sub
+
     Public ReadOnly Property View As ViewBase
         Get
             Return Main.CurrentView()
@@ -49,7 +55,12 @@ Public Class MainProgram
     End Property
 
     Public Function Item(name As String) As ToolStripMenuItem
-        Return CType(Main.mnuMain.Items.Find(name, True).Single(), ToolStripMenuItem)
+        ' Mono's Items.Find ignores searchAllChildren, so the drop-downs are walked here.
+        Return MenuItems(Main.mnuMain.Items).Single(Function(i) i.Name = name)
+    End Function
+
+    Private Shared Function MenuItems(items As ToolStripItemCollection) As IEnumerable(Of ToolStripMenuItem)
+        Return items.OfType(Of ToolStripMenuItem).SelectMany(Function(i) {i}.Concat(MenuItems(i.DropDownItems)))
     End Function
 
     ''' <summary>Clicks a menu item; returns the texts of the modal forms it opened.</summary>

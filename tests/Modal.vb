@@ -2,7 +2,7 @@ Imports System.Reflection
 
 ''' <summary>
 ''' Runs an action and answers, in turn, each modal form it opens: a DialogResult closes the form
-''' with it; a String is typed as the file name of a file dialog and accepted; an Action(Of Form)
+''' with it; a String is typed as the file name of a file dialog and accepted; a Sub(f) lambda
 ''' works the form itself. Unanswered forms get Cancel. Returns the texts seen on each form
 ''' (caption, controls, message).
 ''' </summary>
@@ -33,8 +33,8 @@ Public Module Modal
         If TypeOf a Is String Then
             AllControls(f).OfType(Of ComboBox).First(Function(c) c.DropDownStyle <> ComboBoxStyle.DropDownList).Text = CStr(a)
             f.AcceptButton.PerformClick()
-        ElseIf TypeOf a Is Action(Of Form) Then
-            CType(a, Action(Of Form))(f)
+        ElseIf TypeOf a Is [Delegate] Then
+            CType(a, [Delegate]).DynamicInvoke(f)
         Else
             f.DialogResult = CType(a, DialogResult)
         End If

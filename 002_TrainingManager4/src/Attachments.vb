@@ -154,9 +154,9 @@ Public Class Attachments
     ''' <param name="attachmentID">ID of the selected record</param>
     ''' <remarks>Performs the opration onlt if the first query is successful</remarks>
     Public Sub DeleteAttachment(ByVal attachmentID As Integer)
+        Dim sourceFilePath As String = GetAbsolutePath(attachmentID)
         Dim query As String = String.Format("Delete * from tblAttachments where attachmentID ={0}", attachmentID)
         If _dataHelper.ExecuteNonQuery(query) > 0 Then
-            Dim sourceFilePath As String = GetAbsolutePath(attachmentID)
             If Not String.IsNullOrEmpty(sourceFilePath) Then
                 File.Delete(sourceFilePath)
             End If

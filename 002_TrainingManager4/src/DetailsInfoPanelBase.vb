@@ -209,8 +209,9 @@ Protected Overridable Sub ParentBindingSource_PositionChanged(ByVal sender As Ob
     Protected Function SaveChanges() As Boolean
         If Me.Validate() Then
             Dim result As Boolean = Persist()
-            ' Refresh runs even when the update failed so bound controls reread the row.
-            ParentBindingSource.CurrencyManager.Refresh()
+            ' Runs even when the update failed so bound controls reread the row. Only the current
+            ' item is reset: a full refresh while the grid moves its row breaks the grid on Mono.
+            ParentBindingSource.ResetCurrentItem()
             Return result
         End If
         Return False

@@ -82,7 +82,7 @@ Partial Class EmployeeViewOptions
         Me.optionExpired.Name = "optionExpired"
         Me.optionExpired.Size = New System.Drawing.Size(224, 17)
         Me.optionExpired.TabIndex = 1
-        Me.optionExpired.Text = "Employees with expired training"
+        Me.optionExpired.Text = "With expired training"
         '
         'optionExpiring
         '
@@ -107,7 +107,7 @@ Partial Class EmployeeViewOptions
         Me.optionInRole.Name = "optionInRole"
         Me.optionInRole.Size = New System.Drawing.Size(224, 17)
         Me.optionInRole.TabIndex = 4
-        Me.optionInRole.Text = "Employees in role:"
+        Me.optionInRole.Text = "In role:"
         '
         'cmbRoles
         '

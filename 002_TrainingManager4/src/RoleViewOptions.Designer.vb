@@ -82,7 +82,7 @@ Partial Class RoleViewOptions
         Me.optionExpired.Name = "optionExpired"
         Me.optionExpired.Size = New System.Drawing.Size(224, 17)
         Me.optionExpired.TabIndex = 1
-        Me.optionExpired.Text = "Roles with expired training"
+        Me.optionExpired.Text = "With expired training"
         '
         'optionExpiring
         '
@@ -107,7 +107,7 @@ Partial Class RoleViewOptions
         Me.optionWithTraining.Name = "optionWithTraining"
         Me.optionWithTraining.Size = New System.Drawing.Size(224, 17)
         Me.optionWithTraining.TabIndex = 4
-        Me.optionWithTraining.Text = "Roles with training:"
+        Me.optionWithTraining.Text = "With training:"
         '
         'cmbTrainings
         '

@@ -56,4 +56,11 @@ Public Class RoleViewOptions
         QueryMaintenanceControl1.Enabled = optionCustom.Checked
     End Sub
 
+    ''' <summary>
+    ''' The deleted query must no longer filter the list that the base refreshes next.
+    ''' </summary>
+    Private Sub QueryMaintenanceControl1_QueryDeleted(ByVal queryID As Integer) Handles QueryMaintenanceControl1.QueryDeleted
+        SetViewOptions()
+    End Sub
+
 End Class

@@ -91,7 +91,7 @@ Partial Class StatusViewOptions
         Me.optionExpired.Name = "optionExpired"
         Me.optionExpired.Size = New System.Drawing.Size(224, 17)
         Me.optionExpired.TabIndex = 1
-        Me.optionExpired.Text = "Expired certifications"
+        Me.optionExpired.Text = "Expired"
         '
         'optionExpiring
         '
@@ -99,7 +99,7 @@ Partial Class StatusViewOptions
         Me.optionExpiring.Name = "optionExpiring"
         Me.optionExpiring.Size = New System.Drawing.Size(224, 17)
         Me.optionExpiring.TabIndex = 2
-        Me.optionExpiring.Text = "Certifications expiring within (days):"
+        Me.optionExpiring.Text = "Expiring within (days):"
         '
         'numDays
         '

@@ -82,7 +82,7 @@ Partial Class TrainingEventViewOptions
         Me.optionFuture.Name = "optionFuture"
         Me.optionFuture.Size = New System.Drawing.Size(224, 17)
         Me.optionFuture.TabIndex = 1
-        Me.optionFuture.Text = "Future training events"
+        Me.optionFuture.Text = "Future events"
         '
         'optionUpcoming
         '
@@ -107,7 +107,7 @@ Partial Class TrainingEventViewOptions
         Me.optionForTraining.Name = "optionForTraining"
         Me.optionForTraining.Size = New System.Drawing.Size(224, 17)
         Me.optionForTraining.TabIndex = 4
-        Me.optionForTraining.Text = "Training events for:"
+        Me.optionForTraining.Text = "For training:"
         '
         'cmbTrainings
         '

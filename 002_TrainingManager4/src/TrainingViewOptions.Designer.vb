@@ -88,7 +88,7 @@ Partial Class TrainingViewOptions
         Me.optionRequiredByRoles.Name = "optionRequiredByRoles"
         Me.optionRequiredByRoles.Size = New System.Drawing.Size(224, 17)
         Me.optionRequiredByRoles.TabIndex = 1
-        Me.optionRequiredByRoles.Text = "Training required by roles"
+        Me.optionRequiredByRoles.Text = "Required by roles"
         '
         'optionNotInAnyRoles
         '
@@ -96,7 +96,7 @@ Partial Class TrainingViewOptions
         Me.optionNotInAnyRoles.Name = "optionNotInAnyRoles"
         Me.optionNotInAnyRoles.Size = New System.Drawing.Size(224, 17)
         Me.optionNotInAnyRoles.TabIndex = 2
-        Me.optionNotInAnyRoles.Text = "Training not in any role"
+        Me.optionNotInAnyRoles.Text = "Not in any role"
         '
         'optionExpired
         '
@@ -104,7 +104,7 @@ Partial Class TrainingViewOptions
         Me.optionExpired.Name = "optionExpired"
         Me.optionExpired.Size = New System.Drawing.Size(224, 17)
         Me.optionExpired.TabIndex = 3
-        Me.optionExpired.Text = "With expired certifications"
+        Me.optionExpired.Text = "Expired certifications"
         '
         'optionExpiring
         '
@@ -112,7 +112,7 @@ Partial Class TrainingViewOptions
         Me.optionExpiring.Name = "optionExpiring"
         Me.optionExpiring.Size = New System.Drawing.Size(224, 17)
         Me.optionExpiring.TabIndex = 4
-        Me.optionExpiring.Text = "Certifications expiring within (days):"
+        Me.optionExpiring.Text = "Expiring within (days):"
         '
         'numDays
         '
@@ -129,7 +129,7 @@ Partial Class TrainingViewOptions
         Me.optionForRole.Name = "optionForRole"
         Me.optionForRole.Size = New System.Drawing.Size(224, 17)
         Me.optionForRole.TabIndex = 6
-        Me.optionForRole.Text = "Training for role:"
+        Me.optionForRole.Text = "For role:"
         '
         'cmbRoles
         '

@@ -525,7 +525,9 @@ Partial Public Class ViewBase
             dsCols = GetViewDataBase.GetColumnConfig(CInt(ViewIndex))
             For Each dr As DataRow In dsCols.Tables(0).Rows
                 Dim col As DataGridViewColumn = ViewGridView.Columns(CStr(dr("ColumnName")))
-                col.DisplayIndex = CInt(dr("DisplayIndex"))
+                ' Mono sorts a column set to a taken index by grid order, so there each column is sent
+                ' to the end in turn (the rows come in display order).
+                col.DisplayIndex = If(IsNothing(Type.GetType("Mono.Runtime")), CInt(dr("DisplayIndex")), dgv.Columns.Count + CInt(dr("DisplayIndex")))
                 col.Width = CInt(dr("Width"))
                 col.Visible = CBool(dr("Visible"))
 

@@ -107,6 +107,13 @@ Public Class ViewOptionsBase
                 Dim numControl As NumericUpDown = DirectCast(ctrl, NumericUpDown)
                 AddHandler numControl.MouseUp, AddressOf HandleViewOptionChange
                 AddHandler numControl.KeyUp, AddressOf HandleViewOptionChange
+                ' Mono raises them only on the box's own text box and arrows.
+                If Not IsNothing(Type.GetType("Mono.Runtime")) Then
+                    For Each part As Control In numControl.Controls
+                        AddHandler part.MouseUp, AddressOf HandleViewOptionChange
+                        AddHandler part.KeyUp, AddressOf HandleViewOptionChange
+                    Next
+                End If
             ElseIf TypeOf ctrl Is ComboBox Then
                 Dim comboControl As ComboBox = DirectCast(ctrl, ComboBox)
                 AddHandler comboControl.SelectedIndexChanged, AddressOf HandleViewOptionChange

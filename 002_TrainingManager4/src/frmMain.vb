@@ -27,6 +27,7 @@ Partial Public Class frmMain
             msg.ShowDialog()
 
             Application.Exit()
+            Return
         End If
 
         SetStatus(Nothing)
@@ -116,7 +117,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub frmMain_Shown(sender As Object, e As EventArgs) Handles Me.Shown
-        HandlefrmMainShown()
+        If Not IsDisposed Then HandlefrmMainShown()
     End Sub
 
     Public Sub HandlefrmMainShown()
@@ -140,6 +141,7 @@ Partial Public Class frmMain
 
         If Not HaveValidLicense() Then
             Me.Close()
+            Return
         End If
 
         If Not String.IsNullOrEmpty(My.Settings.DatabasePath) Then

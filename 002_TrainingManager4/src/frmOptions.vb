@@ -207,12 +207,12 @@ Public Class frmOptions
                     ' 200x80, and 300x50 is also stretched up to 80 high. A 150x60 image is saved
                     ' at its own size.
                     If (b.Width > 200 OrElse b.Height > 80) Then
-                        ResizeImage(b, textPath, strUserDocFolder & "\Logos\" + Path.GetFileName(dlg.FileName))
+                        ResizeImage(b, textPath, Path.Combine(strUserDocFolder, "Logos", Path.GetFileName(dlg.FileName)))
                     Else
-                        b.Save(strUserDocFolder & "\Logos\" + Path.GetFileName(dlg.FileName), saveFormat)
+                        b.Save(Path.Combine(strUserDocFolder, "Logos", Path.GetFileName(dlg.FileName)), saveFormat)
                     End If
 
-                    txtLogoPath.Text = strUserDocFolder & "\Logos\" + Path.GetFileName(dlg.FileName)
+                    txtLogoPath.Text = Path.Combine(strUserDocFolder, "Logos", Path.GetFileName(dlg.FileName))
                     My.Settings.LogoPath = txtLogoPath.Text
                     My.Settings.Save()
                 End If
@@ -289,10 +289,11 @@ Public Class frmOptions
     End Sub
 
     ''' <summary>
-    ''' All stored logos live under this folder in the user's Documents.
+    ''' All stored logos live under this folder in the user's Documents. Their paths are joined with
+    ''' the system's separator, as GDI+ on Mono saves to a file name as written.
     ''' </summary>
     Public Function GetRootPath() As String
-        Return String.Format("{0}\TrainingManager4", System.Environment.GetFolderPath(System.Environment.SpecialFolder.MyDocuments))
+        Return Path.Combine(System.Environment.GetFolderPath(System.Environment.SpecialFolder.MyDocuments), "TrainingManager4")
     End Function
 #End Region
 End Class

@@ -177,6 +177,7 @@ Public Class frmUpgrade
                 ' not this method again. It writes the version 2 data into a temporary "Copy of
                 ' <name>" file in the new file's folder.
                 Dim TM2UpgradedCopy As String = Me.UpgradeDatabase(oldFileName, tmpFileName, trainingManagerVersion)
+                If String.IsNullOrEmpty(TM2UpgradedCopy) Then Return String.Empty
                 oldConnectionInfo = New ConnectionInfo(TM2UpgradedCopy)
                 newConnectionInfo = New ConnectionInfo(newFileName)
 

@@ -23,6 +23,41 @@ Public Class hgExBindingSource
         MyBase.New(dataSource, dataMember)
     End Sub
 
+    ''' <summary>
+    ''' The new item becomes the current one, as the callers expect (Mono leaves the old one current).
+    ''' </summary>
+    Public Overrides Function AddNew() As Object
+        Dim item As Object = MyBase.AddNew()
+        Me.Position = Me.Count - 1
+        Return item
+    End Function
+
+    ''' <summary>
+    ''' A position past the end selects the last item, as the callers expect (Mono keeps it as set).
+    ''' </summary>
+    Public Shadows Property Position() As Integer
+        Get
+            Return MyBase.Position
+        End Get
+        Set(ByVal value As Integer)
+            MyBase.Position = Math.Max(0, Math.Min(value, Me.Count - 1))
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' A new list is set from the first item, so that a shorter one has no position past its end
+    ''' (Mono keeps the old position; .NET moves it to the last item).
+    ''' </summary>
+    Public Shadows Property DataSource() As Object
+        Get
+            Return MyBase.DataSource
+        End Get
+        Set(ByVal value As Object)
+            If MyBase.Position > 0 Then MyBase.Position = 0
+            MyBase.DataSource = value
+        End Set
+    End Property
+
     Private _isCurrentDirtyFlag As Boolean = False
     Public Property IsCurrentDirty() As Boolean
         Get

@@ -239,6 +239,7 @@ Namespace Global.System.Data.OleDb
             q = Regex.Replace(q, "\bDate\s*\(\s*\)", "julianday('now','localtime','start of day')", RX)
             q = Regex.Replace(q, "\bDELETE\s+\*\s*FROM\b", "DELETE FROM", RX)
             q = Regex.Replace(q, "@@IDENTITY\b", "last_insert_rowid()", RX)
+            q = Regex.Replace(q, "(?<=\b\d+)(?=(?:AND|OR)\b)", " ", RX)
             Dim u As Match = Regex.Match(q, "^\s*UPDATE\s+(\w+)\s+(?:AS\s+)?(\w+)\s+INNER\s+JOIN\s+(\w+)\s+(?:AS\s+)?(\w+)\s+ON\s+(.+?)\s+SET\s+(.+?)(?:\s+WHERE\s+(.+))?$", RX)
             If u.Success Then
                 q = String.Format("UPDATE {0} AS {1} SET {2} FROM {3} AS {4} WHERE ({5})", u.Groups(1), u.Groups(2),

@@ -1,7 +1,9 @@
-' Stand-in for System.Diagnostics.Process.GetProcessesByName in the main program: Mono names another
-' process after its runtime ("mono-sgen"), not after the program it runs, so here a process counts
-' when its runtime command line runs <name>.exe; this process counts when its entry program is
-' <name>.exe. Everything else is System.Diagnostics.Process.
+' Stand-in for two members of System.Diagnostics.Process in the main program, where Mono differs from
+' Windows. GetProcessesByName: Mono names another process after its runtime ("mono-sgen"), not after
+' the program it runs, so here a process counts when its runtime command line runs <name>.exe, and
+' this process when its entry program is <name>.exe. Start(file): Mono runs a document as a program
+' ("Access denied"), so a file that cannot run goes, as in the Windows shell, to the desktop's opener
+' (xdg-open). Everything else is System.Diagnostics.Process.
 Public Class Process
     Inherits System.Diagnostics.Process
 
@@ -10,8 +12,8 @@ Public Class Process
             Return System.Diagnostics.Process.GetProcessesByName(processName).Select(Function(p) New Process()).ToArray()
         End If
         Dim file As String = processName & ".exe"
-        Dim self As String = IO.Path.GetFileName(System.Reflection.Assembly.GetEntryAssembly().Location)
-        Dim count As Integer = If(String.Equals(self, file, StringComparison.OrdinalIgnoreCase), 1, 0)
+        Dim self As System.Reflection.Assembly = System.Reflection.Assembly.GetEntryAssembly()
+        Dim count As Integer = If(self IsNot Nothing AndAlso String.Equals(IO.Path.GetFileName(self.Location), file, StringComparison.OrdinalIgnoreCase), 1, 0)
         Dim own As Integer = System.Diagnostics.Process.GetCurrentProcess().Id
         For Each dir As String In IO.Directory.GetDirectories("/proc")
             Dim pid As Integer
@@ -25,6 +27,14 @@ Public Class Process
             End Try
         Next
         Return Enumerable.Range(0, count).Select(Function(i) New Process()).ToArray()
+    End Function
+
+    Public Shared Overloads Function Start(ByVal fileName As String) As System.Diagnostics.Process
+        Try
+            Return System.Diagnostics.Process.Start(fileName)
+        Catch ex As ComponentModel.Win32Exception When IO.Directory.Exists("/proc/self") AndAlso IO.File.Exists(fileName)
+            Return System.Diagnostics.Process.Start("xdg-open", """" & fileName & """")
+        End Try
     End Function
 
 End Class

@@ -1,0 +1,225 @@
+Imports Training_Manager_4
+
+''' <summary>Jobs M26-M38 of issue 4: the related-item tabs of employees, trainings and roles.</summary>
+Public Class Main_RecordTabs
+    Inherits RecordsTest
+
+    ''' <summary>Makes row i of a tab's list current, as a click on it does.</summary>
+    Private Shared Sub Pick(panel As Control, i As Integer)
+        Dim g = Grid(panel)
+        g.CurrentCell = g.Rows(i).Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
+    End Sub
+
+    ''' <summary>Selects the item shown as text in a list box.</summary>
+    Private Shared Sub Choose(list As ListBox, text As String)
+        list.SelectedIndex = Enumerable.Range(0, list.Items.Count).First(Function(i) list.GetItemText(list.Items(i)) = text)
+    End Sub
+
+    Private Function Table(sql As String) As String
+        Return String.Join(";", D.ExecuteDatatable(sql).Rows.Cast(Of DataRow).Select(Function(r) String.Join(",", r.ItemArray.Select(Function(x) If(TypeOf x Is Date, CDate(x).ToString("yyyy-MM-dd"), Convert.ToString(x))))))
+    End Function
+
+    <Fact>
+    Public Sub M26_M27_AddTrainingFromCatalogue_QuickAdd_000244()
+        Rows()
+        D.ExecuteNonQuery("INSERT INTO tblTraining(TrainingName,ExpiresInDays) VALUES ('Crane',30)")
+        P.Start()
+        SelectRow(1)
+        Dim v = P.Main.EmployeeView1
+        Press(v.navBtnTraining)
+        Dim names As New List(Of String)
+        Press(v.EmployeeTrainingInfoPanel1.btnAdd, Sub(f)
+                                                       Dim d = CType(f, frmAddEmployeeTraining)
+                                                       d.btnSelect.PerformClick()
+                                                       Dim c = d.AddEmployeeTrainingControl1
+                                                       names.AddRange(c.CheckedListBoxTraining.Items.Cast(Of Object).Select(Function(i) c.CheckedListBoxTraining.GetItemText(i)))
+                                                       c.CheckedListBoxTraining.SetItemChecked(0, True)
+                                                       c.DbDateTimePickerDateQualified.Value = #1/1/2025#
+                                                       c.cbApplyDateToAll.Checked = True
+                                                       d.btnOK.PerformClick()
+                                                   End Sub)
+        Assert.Equal({"Crane", "Forklift"}, names)
+        Assert.Equal({"Crane", "First Aid"}, Column(v.EmployeeTrainingInfoPanel1, "TrainingName").OrderBy(Function(x) x))
+        Assert.Equal("2,3,2025-01-01,2025-01-31", Table("SELECT EmployeeID,TrainingID,DateQualified,ExpirationDate FROM tblEmployeeTraining WHERE TrainingID = 3"))
+        Assert.Equal("2,3,Crane", Table("SELECT EmployeeID,TrainingID,TrainingName FROM tblEmployeeTrainingHistory"))
+
+        Dim seen = Press(v.EmployeeTrainingInfoPanel1.btnAdd, Sub(f)
+                                                                  Dim d = CType(f, frmAddEmployeeTraining)
+                                                                  d.btnQuickAdd.PerformClick()
+                                                                  d.btnOK.PerformClick()
+                                                                  Dim c = d.QuickAddEmployeeTrainingControl1
+                                                                  c.txtTrainingName.Text = "Hoist"
+                                                                  c.DbDateTimePickerDateQualified.Value = #2/1/2025#
+                                                                  c.DbDateTimePickerExpirationDate.Value = #2/11/2025#
+                                                                  d.btnOK.PerformClick()
+                                                              End Sub, DialogResult.OK)
+        Assert.Contains(Text("000244"), seen(1))
+        Assert.Equal("Hoist,10", Table("SELECT TrainingName,ExpiresInDays FROM tblTraining WHERE TrainingID = 4"))
+        Assert.Equal("2,4,2025-02-01,2025-02-11", Table("SELECT EmployeeID,TrainingID,DateQualified,ExpirationDate FROM tblEmployeeTraining WHERE TrainingID = 4"))
+        Assert.Equal({"Crane", "First Aid", "Hoist"}, Column(v.EmployeeTrainingInfoPanel1, "TrainingName").OrderBy(Function(x) x))
+    End Sub
+
+    ''' <summary>Row of the tab's list whose column name shows text.</summary>
+    Private Shared Function RowOf(panel As Control, name As String, text As String) As Integer
+        Return Array.IndexOf(Column(panel, name), text)
+    End Function
+
+    <Fact>
+    Public Sub M28_EditEmployeeTraining_000083_M29_Remove_000247_000248()
+        Rows()
+        P.Start()
+        Dim tab = P.Main.EmployeeView1.EmployeeTrainingInfoPanel1
+        Press(P.Main.EmployeeView1.navBtnTraining)
+        Pick(tab, RowOf(tab, "TrainingName", "First Aid"))
+        Dim states As New List(Of Boolean)
+        Press(tab.btnEdit, Sub(f)
+                               Dim d = CType(f, frmEditEmployeeTraining)
+                               states.Add(d.lblExpirationDateNotice.Visible AndAlso d.lblExpirationDateNotice.Text = Text("000083") AndAlso Not d.DbDateTimePickerExpirationDate.Enabled)
+                               d.DbDateTimePickerDateQualified.Value = #3/1/2025#
+                               states.Add(d.lblExpirationDateNotice.Visible OrElse Not d.DbDateTimePickerExpirationDate.Enabled)
+                               d.txtEmployeeTrainingNotes.Text = "renewed"
+                               d.btnOK.PerformClick()
+                           End Sub)
+        Assert.Equal({True, False}, states)
+        Assert.Equal("2025-03-01,2026-03-01,renewed", Table("SELECT DateQualified,ExpirationDate,EmployeeTrainingNotes FROM tblEmployeeTraining WHERE EmployeeID = 1 AND TrainingID = 1"))
+        Assert.Equal("1,1,2025-03-01", Table("SELECT EmployeeID,TrainingID,DateQualified FROM tblEmployeeTrainingHistory"))
+
+        Pick(tab, RowOf(tab, "TrainingName", "Forklift"))
+        Assert.Contains(String.Format(Text("000247"), vbLf), Press(tab.btnDelete, DialogResult.OK).Single().Replace(vbCr, ""))
+        Pick(tab, RowOf(tab, "TrainingName", "First Aid"))
+        Assert.Contains(String.Format(Text("000248"), "Ann Smith", "First Aid"), Press(tab.btnDelete, DialogResult.Yes).Single())
+        Assert.Equal("2", Table("SELECT TrainingID FROM tblEmployeeTraining WHERE EmployeeID = 1"))
+        Assert.Equal({"Forklift"}, Column(tab, "TrainingName"))
+        Assert.Equal("1", Q("SELECT COUNT(*) FROM tblEmployeeTrainingHistory"))
+    End Sub
+
+    <Fact>
+    Public Sub M30_M31_EmployeeRoles_AssignUnassign_Remove000246()
+        Rows()
+        D.ExecuteNonQuery("INSERT INTO tblTraining(TrainingName) VALUES ('Welding'); INSERT INTO tblRoleTraining VALUES (2,3)")
+        P.Start()
+        Dim tab = P.Main.EmployeeView1.EmployeeRoleInfoPanel1
+        Press(P.Main.EmployeeView1.navBtnRoles)
+        Press(tab.btnNewRole, Sub(f)
+                                  Dim d = CType(f, frmAddRelatedItems)
+                                  Choose(d.ListBoxAll, "Welder")
+                                  d.btnAdd.PerformClick()
+                                  Choose(d.ListBoxSelected, "Driver")
+                                  d.btnRemove.PerformClick()
+                                  d.btnOK.PerformClick()
+                              End Sub)
+        Assert.Equal({"Welder"}, Column(tab, "RoleName"))
+        Assert.Equal("2,1", Table("SELECT RoleID,EmployeeID FROM tblEmployeeRole"))
+        Assert.Equal("1,3,", Table("SELECT EmployeeID,TrainingID,DateQualified FROM tblEmployeeTraining WHERE TrainingID = 3"))
+        Assert.Contains(String.Format(Text("000246"), "Ann Smith", "Welder"), Press(tab.btnDelete, DialogResult.Yes).Single())
+        Assert.Equal("0", Q("SELECT COUNT(*) FROM tblEmployeeRole"))
+        Assert.Empty(Column(tab, "RoleName"))
+    End Sub
+
+    <Fact>
+    Public Sub M32_HistoryShownAndDeleted()
+        Rows()
+        D.ExecuteNonQuery("INSERT INTO tblEmployeeTrainingHistory(EmployeeID,TrainingID,TrainingName,DateQualified) VALUES (1,1,'First Aid',?),(1,1,'First Aid',?),(2,1,'First Aid',?)",
+                          DataHelper.GetParameter("a", #1/1/2023#), DataHelper.GetParameter("b", #1/1/2024#), DataHelper.GetParameter("c", #1/1/2024#))
+        P.Start()
+        Dim tab = P.Main.EmployeeView1.EmployeeHistoryInfoPanel1
+        Press(P.Main.EmployeeView1.navBtnHistory)
+        Assert.Equal(2, Grid(tab).Rows.Count)
+        Assert.Equal(Text("000012") & ": Ann Smith", tab.InfoPanelHeadingControl1.HeadingText)
+        Pick(tab, 0)
+        Dim id = CInt(CType(Grid(tab).CurrentRow.DataBoundItem, DataRowView)("EmployeeTrainingHistoryID"))
+        Assert.Contains(String.Format(Text("000248"), "Ann Smith", "First Aid"), Press(tab.btnDelete, DialogResult.Yes).Single())
+        Assert.Equal("2", Q("SELECT COUNT(*) FROM tblEmployeeTrainingHistory"))
+        Assert.Equal("0", Q("SELECT COUNT(*) FROM tblEmployeeTrainingHistory WHERE EmployeeTrainingHistoryID = " & id))
+        Assert.Equal(1, Grid(tab).Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub M33_M34_EmployeesOfTraining_Add_Remove000258_000248()
+        Rows()
+        P.Start()
+        P.Click("mnuViewTraining")
+        SelectRow(1)
+        Dim v = P.Main.TrainingView1, tab = v.TrainingEmployeesInfoPanel1
+        Press(v.navBtnEmployees)
+        Assert.Equal({"Ann Smith"}, Column(tab, "EmployeeName"))
+        Dim offered As New List(Of String)
+        Press(tab.btnAddEmployee, Sub(f)
+                                      Dim d = CType(f, frmAddTrainingEmployees)
+                                      offered.AddRange(d.CheckedListBoxEmployees.Items.Cast(Of String))
+                                      d.CheckedListBoxEmployees.SetItemChecked(0, True)
+                                      d.DbDateTimePickerDateQualified.Value = #4/1/2025#
+                                      d.cbApplyDateToAll.Checked = True
+                                      d.btnOK.PerformClick()
+                                  End Sub)
+        Assert.Equal({"Bob Jones"}, offered)
+        Assert.Equal("2,2,2025-04-01,", Table("SELECT EmployeeID,TrainingID,DateQualified,ExpirationDate FROM tblEmployeeTraining WHERE TrainingID = 2 AND EmployeeID = 2"))
+        Assert.Equal({"Ann Smith", "Bob Jones"}, Column(tab, "EmployeeName").OrderBy(Function(x) x))
+
+        Pick(tab, RowOf(tab, "EmployeeName", "Ann Smith"))
+        Assert.Contains(String.Format(Text("000258"), vbLf), Press(tab.btnRemoveEmployee, DialogResult.OK).Single().Replace(vbCr, ""))
+        Pick(tab, RowOf(tab, "EmployeeName", "Bob Jones"))
+        Assert.Contains(String.Format(Text("000248"), "Bob Jones", "Forklift"), Press(tab.btnRemoveEmployee, DialogResult.Yes).Single())
+        Assert.Equal("1", Table("SELECT EmployeeID FROM tblEmployeeTraining WHERE TrainingID = 2"))
+        Assert.Equal({"Ann Smith"}, Column(tab, "EmployeeName"))
+    End Sub
+
+    <Fact>
+    Public Sub M35_RolesRequiringTraining_AddGivesItToMembers_Remove()
+        Rows()
+        D.ExecuteNonQuery("INSERT INTO tblEmployeeRole VALUES (2,2)")
+        P.Start()
+        P.Click("mnuViewTraining")
+        SelectRow(1)
+        Dim v = P.Main.TrainingView1, tab = v.TrainingRolesInfoPanel1
+        Press(v.navBtnRoles)
+        Assert.Equal({"Driver"}, Column(tab, "RoleName"))
+        Press(tab.btnAddRole, Sub(f)
+                                  Dim d = CType(f, frmAddRelatedItems)
+                                  d.btnAddAll.PerformClick()
+                                  d.btnOK.PerformClick()
+                              End Sub)
+        Assert.Equal({"Driver", "Welder"}, Column(tab, "RoleName").OrderBy(Function(x) x))
+        Assert.Equal("1;2", Table("SELECT RoleID FROM tblRoleTraining WHERE TrainingID = 2 ORDER BY RoleID"))
+        Assert.Equal("1;2", Table("SELECT EmployeeID FROM tblEmployeeTraining WHERE TrainingID = 2 ORDER BY EmployeeID"))
+        Pick(tab, RowOf(tab, "RoleName", "Welder"))
+        Press(tab.btnDelete, DialogResult.Yes)
+        Assert.Equal("1", Table("SELECT RoleID FROM tblRoleTraining WHERE TrainingID = 2"))
+        Assert.Equal({"Driver"}, Column(tab, "RoleName"))
+    End Sub
+
+    <Fact>
+    Public Sub M36_M37_M38_RoleEmployeesAndTrainings()
+        Rows()
+        P.Start()
+        P.Click("mnuViewRoles")
+        SelectRow(1)
+        Dim v = P.Main.RoleView1, people = v.RoleEmployeesInfoPanel1, trainings = v.RoleTrainingInfoPanel1
+        Press(v.navBtnEmployees)
+        Press(people.btnAddEmployee, Sub(f)
+                                         Dim d = CType(f, frmAddRelatedItems)
+                                         Choose(d.ListBoxAll, "Bob Jones")
+                                         d.btnAdd.PerformClick()
+                                         d.btnOK.PerformClick()
+                                     End Sub)
+        Assert.Equal({"Bob Jones"}, Column(people, "EmployeeName"))
+        Assert.Equal("1,1;2,2", Table("SELECT RoleID,EmployeeID FROM tblEmployeeRole ORDER BY RoleID"))
+
+        Press(v.navBtnTraining)
+        Press(trainings.btnAddTraining, Sub(f)
+                                            Dim d = CType(f, frmAddRelatedItems)
+                                            Choose(d.ListBoxAll, "Forklift")
+                                            d.btnAdd.PerformClick()
+                                            d.btnOK.PerformClick()
+                                        End Sub)
+        Assert.Equal({"Forklift"}, Column(trainings, "TrainingName"))
+        Assert.Equal("2", Table("SELECT TrainingID FROM tblRoleTraining WHERE RoleID = 2"))
+        Assert.Equal("1;2", Table("SELECT TrainingID FROM tblEmployeeTraining WHERE EmployeeID = 2 ORDER BY TrainingID"))
+
+        Press(v.navBtnEmployees)
+        Assert.Contains(String.Format(Text("000276"), "Bob Jones", "Welder"), Press(people.btnDelete, DialogResult.Yes).Single())
+        Assert.Equal("1,1", Table("SELECT RoleID,EmployeeID FROM tblEmployeeRole"))
+        Assert.Empty(Column(people, "EmployeeName"))
+    End Sub
+
+End Class

@@ -1,0 +1,267 @@
+Imports Training_Manager_4
+
+''' <summary>
+''' Base of the record tests of issue 4: a fresh program (P) on a fresh database. Rows() adds Ann
+''' (ann@example.org; First Aid and Forklift; role Driver, which requires Forklift), Bob (First Aid),
+''' trainings First Aid (365 days) and Forklift, roles Driver and Welder, and event Refresher (First
+''' Aid, Bob booked). Every click goes through Modal.Answer, so no dialog is left open.
+''' </summary>
+Public MustInherit Class RecordsTest
+    Implements IDisposable
+
+    Protected ReadOnly P As New MainProgram
+    Protected ReadOnly D As New DataHelper(New ConnectionInfo(P.Db).ConnectionString)
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        P.Dispose()
+    End Sub
+
+    Protected Sub Rows()
+        D.ExecuteNonQuery("INSERT INTO tblEmployee(EmployeeName,EmployeeEmail) VALUES ('Ann Smith','ann@example.org'),('Bob Jones',NULL)")
+        D.ExecuteNonQuery("INSERT INTO tblTraining(TrainingName,ExpiresInDays) VALUES ('First Aid',365),('Forklift',NULL)")
+        D.ExecuteNonQuery("INSERT INTO tblRole(RoleName) VALUES ('Driver'),('Welder'); INSERT INTO tblEmployeeRole VALUES (1,1); INSERT INTO tblRoleTraining VALUES (1,2)")
+        D.ExecuteNonQuery("INSERT INTO tblEmployeeTraining(EmployeeID,TrainingID) VALUES (1,1),(1,2),(2,1)")
+        D.ExecuteNonQuery("INSERT INTO tblTrainingEvent(TrainingID,TrainingEventName,TrainingEventDate) VALUES (1,'Refresher',?); INSERT INTO tblTrainingEventEmployee VALUES (1,2)",
+                          DataHelper.GetParameter("d", #4/1/2030#))
+    End Sub
+
+    Protected Function Q(sql As String) As String
+        Return Convert.ToString(D.ExecuteScalar(sql))
+    End Function
+
+    Protected Shared Function Text(key As String) As String
+        Return Language.GetSingleTonInstance.GetDisplayText(key)
+    End Function
+
+    ''' <summary>Clicks a tool strip item (or a button), answering the modal forms it opens.</summary>
+    Protected Shared Function Press(item As Object, ParamArray answers() As Object) As List(Of String)
+        Return Modal.Answer(Sub() item.PerformClick(), answers)
+    End Function
+
+    ''' <summary>The tool strip item called name inside c.</summary>
+    Protected Shared Function Item(c As Control, name As String) As ToolStripItem
+        Return Modal.AllControls(c).OfType(Of ToolStrip).SelectMany(Function(t) t.Items.Cast(Of ToolStripItem)).First(Function(i) i.Name = name)
+    End Function
+
+    Protected Shared Function Grid(c As Control) As DataGridView
+        Return Modal.AllControls(c).OfType(Of DataGridView).First()
+    End Function
+
+    ''' <summary>The cell texts of column name in the grid of c.</summary>
+    Protected Shared Function Column(c As Control, name As String) As String()
+        Dim g = Grid(c)
+        Return g.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(name).FormattedValue)).ToArray()
+    End Function
+
+    ''' <summary>Makes row i of the view's list current, as a click on it does.</summary>
+    Protected Sub SelectRow(i As Integer)
+        Dim g = P.View.GetGridView()
+        Modal.Answer(Sub() g.CurrentCell = g.Rows(i).Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible))
+    End Sub
+
+    ''' <summary>The control of the Details tab bound to column name.</summary>
+    Protected Function Field(name As String) As Control
+        Return Modal.AllControls(P.View.GetDetailsInfoPanel1()).First(Function(c) c.DataBindings.Cast(Of Binding).Any(Function(b) b.BindingMemberInfo.BindingField = name AndAlso b.PropertyName <> "Tag"))
+    End Function
+
+End Class
+
+''' <summary>Jobs M11-M13 and M19-M25 of issue 4: views, records, checks and the related-items area.</summary>
+Public Class Main_Records
+    Inherits RecordsTest
+
+    <Fact>
+    Public Sub M11_SwitchViewByNavBarAndViewMenu()
+        Rows()
+        P.Start()
+        Press(Item(P.Main.NavBar1, "trainingStackButton"))
+        Assert.Same(P.Main.TrainingView1, P.View)
+        Assert.Equal({"First Aid", "Forklift"}, Column(P.View, "TrainingName"))
+        Assert.True(P.Item("mnuAddTraining").Available)
+        Assert.False(P.Item("mnuAddEmployee").Available)
+        P.Click("mnuViewRoles")
+        Assert.Same(P.Main.RoleView1, P.View)
+        Assert.True(P.Item("mnuDeleteRole").Available)
+        P.Click("mnuViewStatus")
+        Assert.Same(P.Main.StatusView1, P.View)
+        Assert.False(P.Item("mnuEdit").Available)
+        Assert.True(P.Item("mnuPreviewTrainingExpiration").Available)
+        Press(Item(P.Main.NavBar1, "EmployeeStackButton"))
+        Assert.Same(P.Main.EmployeeView1, P.View)
+        Assert.Equal({"Ann Smith", "Bob Jones"}, Column(P.View, "EmployeeName"))
+    End Sub
+
+    <Fact>
+    Public Sub M12_SelectRecord_DetailsAndTabsFollow_Navigator()
+        Rows()
+        P.Start()
+        Dim v = P.Main.EmployeeView1
+        SelectRow(1)
+        Assert.Equal("Bob Jones", Field("EmployeeName").Text)
+        Assert.Equal(Text("000028") & " Bob Jones", v.EmployeeDetailsInfoPanel1.InfoPanelHeadingControl1.HeadingText)
+        Press(v.navBtnTraining)
+        Assert.Equal({"First Aid"}, Column(v.EmployeeTrainingInfoPanel1, "TrainingName"))
+        SelectRow(0)
+        Assert.Equal({"First Aid", "Forklift"}, Column(v.EmployeeTrainingInfoPanel1, "TrainingName"))
+        Press(v.navBtnRoles)
+        Assert.Equal({"Driver"}, Column(v.EmployeeRoleInfoPanel1, "RoleName"))
+        Press(v.navBtnDetails)
+        Press(v.EmployeeDetailsInfoPanel1.BindingNavigatorMoveNextItem1)
+        Assert.Equal("Bob Jones", P.Record("EmployeeName"))
+        Assert.Equal("Bob Jones", Field("EmployeeName").Text)
+    End Sub
+
+    <Fact>
+    Public Sub M13_RefreshReloadsList()
+        Rows()
+        P.Start()
+        SelectRow(1)
+        D.ExecuteNonQuery("INSERT INTO tblEmployee(EmployeeName) VALUES ('Abe Cole')")
+        Press(P.Main.EmployeeView1.btnRefresh)
+        Assert.Equal({"Abe Cole", "Ann Smith", "Bob Jones"}, Column(P.View, "EmployeeName"))
+        Assert.Equal("Bob Jones", P.Record("EmployeeName"))
+    End Sub
+
+    ''' <summary>Types text into a details field, leaves it and saves with the panel's Save button.</summary>
+    Private Function TypeAndSave(name As String, value As String) As List(Of String)
+        Edit(name, Sub(c) c.Text = value)
+        Return Press(Item(P.View.GetDetailsInfoPanel1(), "SaveToolStripButton"))
+    End Function
+
+    <Fact>
+    Public Sub M19_M20_M21_AddEmployeeTrainingRole()
+        P.Start()
+        Assert.Empty(P.Click("mnuDeleteEmployee"))
+        P.Click("mnuAddEmployee")
+        Press(Item(P.View.GetDetailsInfoPanel1(), "SaveToolStripButton"))
+        P.Click("mnuAddEmployee")
+        Assert.Equal("<" & Text("000347") & ">1", Field("EmployeeName").Text)
+        Assert.Empty(TypeAndSave("EmployeeName", "Dee Park"))
+        Assert.Equal("<" & Text("000347") & ">,Dee Park", Q("SELECT GROUP_CONCAT(EmployeeName) FROM tblEmployee"))
+        P.Click("mnuViewTraining")
+        Press(P.Main.TrainingView1.btnNew)
+        Assert.Equal("<" & Text("000348") & ">", Field("TrainingName").Text)
+        Assert.Empty(TypeAndSave("TrainingName", "Crane"))
+        Assert.Equal("Crane", Q("SELECT TrainingName FROM tblTraining"))
+        P.Click("mnuViewRoles")
+        P.Click("mnuAddRole")
+        Assert.Empty(TypeAndSave("RoleName", "Rigger"))
+        Assert.Equal("Rigger", Q("SELECT RoleName FROM tblRole"))
+        Assert.Equal({"Rigger"}, Column(P.View, "RoleName"))
+    End Sub
+
+    ''' <summary>Edits a details field as a user does: focus in, change, focus out (the grid); returns the texts of the dialogs.</summary>
+    Private Function Edit(name As String, change As Action(Of Control), ParamArray answers() As Object) As List(Of String)
+        Dim c = Field(name)
+        c.Focus()
+        change(c)
+        Return Modal.Answer(Sub() P.View.GetGridView().Focus(), answers)
+    End Function
+
+    ''' <summary>Types s into c key by key.</summary>
+    Private Shared Sub Type(c As Control, s As String)
+        Dim box = If(c.Controls.OfType(Of TextBox).FirstOrDefault(), c)
+        For i = 0 To s.Length
+            box.Text = s.Substring(0, i)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub M22_AddTrainingEvent_OkNeedsTrainingAndName000114()
+        Rows()
+        P.Start()
+        P.Click("mnuViewTrainingEvent")
+        Dim states As New List(Of Boolean)
+        P.Click("mnuAddTrainingEvent", Sub(f)
+                                           Dim d = CType(f, frmAddTrainingEvent)
+                                           states.Add(d.btnOK.Enabled OrElse Not d.lblNameWarning.Visible OrElse d.lblNameWarning.Text <> Text("000114"))
+                                           d.comboTrainings.SelectedIndex = 1
+                                           states.Add(d.btnOK.Enabled)
+                                           d.DateTimePickerTrainingEventDate.Value = #5/2/2031#
+                                           d.txtTrainingEventName.Focus()
+                                           d.txtTrainingEventNotes.Text = "Yard"
+                                           states.Add(d.btnOK.Enabled)
+                                           d.btnOK.PerformClick()
+                                       End Sub)
+        Assert.Equal({False, False, True}, states)
+        Dim name = "Forklift - " & #5/2/2031#.ToShortDateString()
+        Assert.Equal({name, "Refresher"}, Column(P.View, "TrainingEventName"))
+        Assert.Equal("2|" & name & "|Yard", Q("SELECT TrainingID || '|' || TrainingEventName || '|' || TrainingEventNotes FROM tblTrainingEvent WHERE TrainingEventID = 2"))
+    End Sub
+
+    <Fact>
+    Public Sub M23_EditTextYesNoNumberDateKeywordAndSave()
+        Rows()
+        P.Start()
+        P.Main.Employee.AddCustomField("Shift", Customization.FieldType.ComboBox)
+        D.ExecuteNonQuery("INSERT INTO tblFieldOptionValues SELECT MAX(FieldID), 'Night' FROM tblFields")
+        P.View.LoadCustomLayout()
+        P.View.RefreshData()
+        Edit("EmployeeName", Sub(c) c.Text = "Ann Smyth")
+        Edit("InActive", Sub(c) CType(c, CheckBox).Checked = True)
+        Edit("Shift", Sub(c) CType(c, ComboBox).SelectedItem = "Night")
+        Assert.Empty(Press(Item(P.View.GetDetailsInfoPanel1(), "SaveToolStripButton")))
+        Assert.Equal("Ann Smyth|-1|Night", Q("SELECT EmployeeName || '|' || InActive || '|' || Shift FROM tblEmployee WHERE EmployeeID = 1"))
+        Assert.Equal("Ann Smyth", Column(P.View, "EmployeeName")(0))
+
+        P.Click("mnuViewTraining")
+        Edit("ExpiresInDays", Sub(c) Type(c, "30"))
+        P.Click("mnuSaveChanges")
+        Assert.Equal("30", Q("SELECT ExpiresInDays FROM tblTraining WHERE TrainingID = 1"))
+
+        P.Click("mnuViewTrainingEvent")
+        Edit("TrainingEventDate", Sub(c) CType(c, DBDateTimePicker).Value = #6/3/2031#)
+        Edit("TrainingEventActualDate", Sub(c) CType(c, DBDateTimePicker).Value = #6/4/2031#)
+        Press(Item(P.View.GetDetailsInfoPanel1(), "SaveToolStripButton"))
+        Assert.Equal({#6/3/2031#, #6/4/2031#}, {D.ExecuteScalar("SELECT TrainingEventDate FROM tblTrainingEvent"), D.ExecuteScalar("SELECT TrainingEventActualDate FROM tblTrainingEvent")})
+    End Sub
+
+    <Fact>
+    Public Sub M24_DeleteAsks000239_NoKeeps_YesDeletesWithItsLinks()
+        Rows()
+        P.Start()
+        SelectRow(1)
+        Dim seen = P.Click("mnuDeleteEmployee", DialogResult.No)
+        Assert.Contains(String.Format(Text("000239"), vbLf, "Employees"), seen.Single().Replace(vbCr, ""))
+        Assert.Equal("2", Q("SELECT COUNT(*) FROM tblEmployee"))
+        Press(P.Main.EmployeeView1.btnDelete, DialogResult.Yes)
+        Assert.Equal({"Ann Smith"}, Column(P.View, "EmployeeName"))
+        Assert.Equal("0", Q("SELECT COUNT(*) FROM tblEmployeeTraining WHERE EmployeeID = 2"))
+        Assert.Equal("0", Q("SELECT COUNT(*) FROM tblTrainingEventEmployee"))
+        P.Click("mnuViewRoles")
+        P.Click("mnuDeleteRole", DialogResult.Yes)
+        Assert.Equal("Welder", Q("SELECT GROUP_CONCAT(RoleName) FROM tblRole"))
+        Assert.Equal("0", Q("SELECT COUNT(*) FROM tblRoleTraining"))
+    End Sub
+
+    <Fact>
+    Public Sub M19_M23_Checks_000480_000479_000477_000547_000549()
+        Rows()
+        P.Start()
+        Assert.Contains(Text("000480"), Edit("EmployeeName", Sub(c) c.Text = "", DialogResult.OK).Single())
+        Assert.Contains(String.Format(Text("000479"), "Bob Jones"), Edit("EmployeeName", Sub(c) c.Text = "Bob Jones", DialogResult.OK).Single())
+        Edit("EmployeeName", Sub(c) c.Text = "Ann Smith")
+        Assert.Contains(Text("000477"), Edit("EmployeeEmail", Sub(c) c.Text = "ann at home", DialogResult.OK).Single())
+        Edit("EmployeeEmail", Sub(c) c.Text = "ann@example.org")
+        Assert.Equal("Ann Smith|ann@example.org", Q("SELECT EmployeeName || '|' || EmployeeEmail FROM tblEmployee WHERE EmployeeID = 1"))
+        P.Click("mnuViewTraining")
+        Assert.Contains(Text("000547"), Edit("TrainingName", Sub(c) c.Text = "", DialogResult.OK).Single())
+        Edit("TrainingName", Sub(c) c.Text = "First Aid")
+        P.Click("mnuViewRoles")
+        Assert.Contains(Text("000549"), Edit("RoleName", Sub(c) c.Text = "", DialogResult.OK).Single())
+        Edit("RoleName", Sub(c) c.Text = "Driver")
+    End Sub
+
+    <Fact>
+    Public Sub M25_CollapseAndExpandRelatedItems()
+        P.Start()
+        Dim panel = P.Main.EmployeeView1.panelDetails
+        Dim selector = P.Main.EmployeeView1.InfoPanelSelector1
+        Dim height = panel.Height
+        Press(selector.btnShowHide)
+        Assert.Equal(selector.Height, panel.Height)
+        Press(selector.btnShowHide)
+        Assert.Equal(height, panel.Height)
+    End Sub
+
+End Class
