@@ -18,32 +18,30 @@ Public Class Main_RecordEvents
         Return list.Items.Cast(Of Object).Select(Function(i) list.GetItemText(i)).ToArray()
     End Function
 
-    <Fact(Skip:="Hangs under the console runner on Mono; to be finished.")>
-    Public Sub M39_Attendees_AddAllRemoveAll_Remove_FilterByDays_Add()
+    <Fact>
+    Public Sub M39_Attendees_FilterByDays_Add_AddAll_Remove_RemoveAll()
         Dim v = ShowEvents()
         Dim tab = v.TrainingEventEmployeeInfoPanel1
         Press(v.navBtnEmployees)
         Assert.Equal({"Bob Jones"}, Column(tab, "EmployeeName"))
         Dim seen As New List(Of String)
-        Press(tab.btnAddEmployee, Sub(f)
-                                      Dim d = CType(f, frmAddTrainingEventEmployees)
-                                      Dim g = d.DataGridViewEmployees
-                                      d.btnRemoveAll.PerformClick()
-                                      seen.Add(String.Join(",", Names(d.ListBoxSelected)))
-                                      d.btnAddAll.PerformClick()
-                                      seen.Add(String.Join(",", Names(d.ListBoxSelected)))
-                                      d.ListBoxSelected.SelectedIndex = 1
-                                      d.btnRemove.PerformClick()
-                                      seen.Add(String.Join(",", Names(d.ListBoxSelected)))
-                                      d.chkFilterByDays.Checked = True
-                                      seen.Add(String.Join(",", g.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("EmployeeName").Value)))
-                                      d.btnRemoveAll.PerformClick()
-                                      g.Rows(0).Selected = True
-                                      d.btnAdd.PerformClick()
-                                      seen.Add(String.Join(",", Names(d.ListBoxSelected)))
-                                      d.btnOK.PerformClick()
-                                  End Sub)
-        Assert.Equal({"", "Ann Smith,Bob Jones", "Ann Smith", "Ann Smith", "Ann Smith"}, seen)
+        Press(tab.btnAddEmployee, Work(Of frmAddTrainingEventEmployees)(Sub(d)
+                                                                            Dim g = d.DataGridViewEmployees
+                                                                            Dim listed = Sub() seen.Add(String.Join(",", g.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("EmployeeName").Value)) & "|" & String.Join(",", Names(d.ListBoxSelected)))
+                                                                            listed()
+                                                                            d.btnRemoveAll.PerformClick()
+                                                                            g.Rows(0).Selected = True
+                                                                            d.btnAdd.PerformClick()
+                                                                            listed()
+                                                                            d.chkFilterByDays.Checked = False
+                                                                            d.btnAddAll.PerformClick()
+                                                                            listed()
+                                                                            d.ListBoxSelected.SelectedIndex = 1
+                                                                            d.btnRemove.PerformClick()
+                                                                            listed()
+                                                                            d.btnOK.PerformClick()
+                                                                        End Sub))
+        Assert.Equal({"Ann Smith|Bob Jones", "Ann Smith|Ann Smith", "Ann Smith,Bob Jones|Ann Smith,Bob Jones", "Ann Smith,Bob Jones|Ann Smith"}, seen)
         Assert.Equal("1", Q("SELECT GROUP_CONCAT(EmployeeID) FROM tblTrainingEventEmployee WHERE TrainingEventID = 1"))
         Assert.Equal({"Ann Smith"}, Column(tab, "EmployeeName"))
     End Sub
@@ -51,28 +49,26 @@ Public Class Main_RecordEvents
     <Fact>
     Public Sub M40_RecordEventCompleted_AttendeesQualified()
         Dim v = ShowEvents()
-        Press(v.TrainingEventDetailsInfoPanel1.btnEdit, Sub(f)
-                                                            Dim d = CType(f, frmEditTrainingEvent)
+        Press(v.TrainingEventDetailsInfoPanel1.btnEdit, Work(Of frmEditTrainingEvent)(Sub(d)
                                                             d.DateTimePickerQualified.Value = #5/1/2025#
                                                             d.txtComments.Text = "passed"
                                                             d.btnSelectAll.PerformClick()
                                                             d.btnOK.PerformClick()
-                                                        End Sub)
+                                                        End Sub))
         Dim row = D.ExecuteDataRow("SELECT DateQualified, ExpirationDate, EmployeeTrainingNotes FROM tblEmployeeTraining WHERE EmployeeID = 2 AND TrainingID = 1")
         Assert.Equal({#5/1/2025#, #5/1/2026#, "passed"}, row.ItemArray)
         Assert.Equal("2", Q("SELECT GROUP_CONCAT(EmployeeID) FROM tblEmployeeTrainingHistory"))
         Assert.Equal("", Q("SELECT DateQualified FROM tblEmployeeTraining WHERE EmployeeID = 1 AND TrainingID = 1"))
     End Sub
 
-    <Fact(Skip:="Hangs under the console runner on Mono; to be finished.")>
+    <Fact>
     Public Sub M41_EmailAttendees_NoServer000267_NoSender000465_Sent_MailProgram000272()
         Dim v = ShowEvents()
         D.ExecuteNonQuery("INSERT INTO tblTrainingEventEmployee VALUES (1,1)")
         Using smtp As New Smtp
             Dim recipients As String = Nothing
             Dim seen = Press(v.TrainingEventDetailsInfoPanel1.btnEmailAttendees,
-                             Sub(f)
-                                 Dim d = CType(f, frmEmailAttendees)
+                             Work(Of frmEmailAttendees)(Sub(d)
                                  recipients = d.lblValidRecipients.Text
                                  P.S.SMTPServer = ""
                                  d.btnOK.PerformClick()
@@ -81,7 +77,7 @@ Public Class Main_RecordEvents
                                  d.btnOK.PerformClick()
                                  P.S.EmailFromAddress = "tm@example.org"
                                  d.btnOK.PerformClick()
-                             End Sub, DialogResult.OK, DialogResult.OK)
+                             End Sub), DialogResult.OK, DialogResult.OK)
             Assert.Equal(String.Format(Text("000273"), 1), recipients)
             Assert.Contains(Text("000267"), seen(1))
             Assert.Contains(Text("000465"), seen(2))
@@ -91,10 +87,7 @@ Public Class Main_RecordEvents
             Assert.Contains("Subject: " & String.Format(Text("000269"), "First Aid", #4/1/2030#.ToShortDateString()), mail)
         End Using
         ' This host's runtime hands a mailto: link to no mail program, so the program reports 000272.
-        Dim tried = Press(v.TrainingEventDetailsInfoPanel1.btnEmailAttendees, Sub(f)
-                                                                                  CType(f, frmEmailAttendees).btnAlternateEmail.PerformClick()
-                                                                                  CType(f, frmEmailAttendees).btnCancel.PerformClick()
-                                                                              End Sub, DialogResult.OK)
+        Dim tried = Press(v.TrainingEventDetailsInfoPanel1.btnEmailAttendees, Work(Of frmEmailAttendees)(Sub(d) d.btnAlternateEmail.PerformClick()), DialogResult.OK)
         Assert.Contains(Text("000272").Split("{"c)(0), tried(1))
     End Sub
 

@@ -33,9 +33,26 @@ Public MustInherit Class RecordsTest
         Return Language.GetSingleTonInstance.GetDisplayText(key)
     End Function
 
-    ''' <summary>Clicks a tool strip item (or a button), answering the modal forms it opens.</summary>
-    Protected Shared Function Press(item As Object, ParamArray answers() As Object) As List(Of String)
-        Return Modal.Answer(Sub() item.PerformClick(), answers)
+    Private _failure As Exception
+
+    ''' <summary>Clicks a tool strip item (or a button), answering the modal forms it opens; raises a failure of their steps.</summary>
+    Protected Function Press(item As Object, ParamArray answers() As Object) As List(Of String)
+        _failure = Nothing
+        Dim seen = Modal.Answer(Sub() item.PerformClick(), answers)
+        If _failure IsNot Nothing Then Throw New Exception("Dialog steps failed", _failure)
+        Return seen
+    End Function
+
+    ''' <summary>Works a dialog of type T with steps; a dialog they leave open is closed, so a failure cannot hang the run.</summary>
+    Protected Function Work(Of T As Form)(steps As Action(Of T)) As Action(Of Form)
+        Return Sub(f)
+                   Try
+                       steps(CType(f, T))
+                   Catch ex As Exception
+                       _failure = ex
+                   End Try
+                   If f.Visible Then f.Close()
+               End Sub
     End Function
 
     ''' <summary>The tool strip item called name inside c.</summary>
@@ -172,8 +189,7 @@ Public Class Main_Records
         P.Start()
         P.Click("mnuViewTrainingEvent")
         Dim states As New List(Of Boolean)
-        P.Click("mnuAddTrainingEvent", Sub(f)
-                                           Dim d = CType(f, frmAddTrainingEvent)
+        Press(P.Item("mnuAddTrainingEvent"), Work(Of frmAddTrainingEvent)(Sub(d)
                                            states.Add(d.btnOK.Enabled OrElse Not d.lblNameWarning.Visible OrElse d.lblNameWarning.Text <> Text("000114"))
                                            d.comboTrainings.SelectedIndex = 1
                                            states.Add(d.btnOK.Enabled)
@@ -182,7 +198,7 @@ Public Class Main_Records
                                            d.txtTrainingEventNotes.Text = "Yard"
                                            states.Add(d.btnOK.Enabled)
                                            d.btnOK.PerformClick()
-                                       End Sub)
+                                       End Sub))
         Assert.Equal({False, False, True}, states)
         Dim name = "Forklift - " & #5/2/2031#.ToShortDateString()
         Assert.Equal({name, "Refresher"}, Column(P.View, "TrainingEventName"))

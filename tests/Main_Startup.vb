@@ -12,44 +12,44 @@ Public Class Main_Startup
         "INSERT INTO tblRole(RoleName) VALUES ('Driver');INSERT INTO tblEmployeeTraining(EmployeeID,TrainingID) VALUES (1,1);" &
         "INSERT INTO tblTrainingEvent(TrainingID,TrainingEventName,TrainingEventDate) VALUES (1,'Refresher',julianday('now'));"
 
-    ''' <summary>Runs the built program from its Sub Main in an application domain of its own, with a fresh template copy
-    ''' saved as the last database; closes its main window once that database is open. Returns the names of the forms it
-    ''' showed, the main window's title, then the texts of its modal forms.</summary>
+    ''' <summary>Runs the program from its Sub Main, here or (ownDomain) as the built exe in an application domain whose entry
+    ''' program it is, with a fresh template copy saved as the last database; closes its main window once that database is
+    ''' open. Returns the names of the forms it showed, the main window's title, then the texts of its modal forms.</summary>
     Public Class Copy
         Inherits MarshalByRefObject
-        Public Function Run() As String()
-            Dim shown As New List(Of String)
+        Public Function Run(ownDomain As Boolean) As String()
+            Dim shown As New List(Of String), started As Boolean
             Using p As New MainProgram, t As New Timer With {.Interval = 100}
+                ' The main window is closed once its Shown is over, not from the message pumping inside it.
                 AddHandler t.Tick, Sub()
                                        For Each f In Application.OpenForms.Cast(Of Form).ToList()
+                                           If f.Name = "frmMain" AndAlso Not shown.Contains(f.Name) Then AddHandler f.Shown, Sub() started = True
                                            If Not shown.Contains(f.Name) Then shown.Add(f.Name)
-                                           If f.Name = "frmMain" AndAlso f.Text.EndsWith(p.Db) Then shown.Add(f.Text) : f.Close()
+                                           If started AndAlso f.Name = "frmMain" AndAlso f.Text.EndsWith(p.Db) Then shown.Add(f.Text) : f.Close()
                                        Next
                                    End Sub
                 t.Start()
                 Dim answer As Action(Of Form) = Sub(f)
                                                     If TypeOf f Is frmActivationRequired Then MainProgram.Continue(f) Else f.DialogResult = DialogResult.OK
                                                 End Sub
-                Return shown.Concat(Modal.Answer(Sub() AppDomain.CurrentDomain.ExecuteAssembly(Exe), answer, answer)).ToArray()
+                Dim main As Action = Sub() GetType(frmMain).Assembly.EntryPoint.Invoke(Nothing, {New String() {}})
+                If ownDomain Then main = Sub() AppDomain.CurrentDomain.ExecuteAssembly(Exe)
+                Return shown.Concat(Modal.Answer(main, answer, answer)).ToArray()
             End Using
         End Function
     End Class
 
-    Private Shared Function RunCopy() As String()
-        Dim d = AppDomain.CreateDomain("copy", Nothing, New AppDomainSetup With {.ApplicationBase = MainProgram.Bin, .ConfigurationFile = Exe & ".config"})
-        Return CType(d.CreateInstanceAndUnwrap(GetType(Copy).Assembly.FullName, GetType(Copy).FullName), Copy).Run()
-    End Function
-
-    <Fact(Skip:="Hangs under the console runner on Mono; to be finished.")>
+    <Fact>
     Public Sub M1_StartShowsSplashAndMainWindowAndReopensLastDatabase_SecondCopyShows481AndExits()
-        Dim seen = RunCopy()
+        Dim seen = New Copy().Run(False)
         Assert.Equal({"frmSplash", "frmMain", "frmActivationRequired"}, seen.Take(3))
         Assert.Contains(seen, Function(s) s.StartsWith("Training Manager 4 - /"))
         Assert.Contains("14 days remaining", seen.Last())
-        ' The second copy runs while the first runs as a process of its own.
+        ' The second copy, whose entry program must be the exe, runs while the first runs as a process of its own.
+        Dim d = AppDomain.CreateDomain("copy", Nothing, New AppDomainSetup With {.ApplicationBase = MainProgram.Bin, .ConfigurationFile = Exe & ".config"})
         Using first = Process.Start(New ProcessStartInfo("mono", """" & Exe & """") With {.UseShellExecute = False})
             Try
-                seen = RunCopy()
+                seen = CType(d.CreateInstanceAndUnwrap(GetType(Copy).Assembly.FullName, GetType(Copy).FullName), Copy).Run(True)
             Finally
                 first.Kill()
             End Try
