@@ -60,16 +60,23 @@ Public Class MyGlobals
         End Get
     End Property
 
+    ''' <summary>
+    ''' A reload keeps the chosen item where it still exists.
+    ''' </summary>
     Friend Shared Sub LoadCombo(ByVal c As ComboBox, ByVal viewData As ViewDataBase)
+        Dim chosen As Object = c.SelectedValue
         c.DisplayMember = viewData.ViewTitleFieldName
         c.ValueMember = viewData.ViewPrimaryKeyFieldName
         c.DataSource = viewData.GetListBoxData.Tables(0)
+        If Not IsNothing(chosen) Then c.SelectedValue = chosen
     End Sub
 
     Friend Shared Sub LoadQueryCombo(ByVal c As ComboBox, ByVal viewData As ViewDataBase)
+        Dim chosen As Object = c.SelectedValue
         c.DisplayMember = Query.ViewTitleFieldName
         c.ValueMember = Query.ViewPrimaryKeyFieldName
         c.DataSource = viewData.GetCustomQueryList()
+        If Not IsNothing(chosen) Then c.SelectedValue = chosen
     End Sub
 
     Friend Shared ReadOnly Property ConnectionString() As String

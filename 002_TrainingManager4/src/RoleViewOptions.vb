@@ -17,12 +17,8 @@ Public Class RoleViewOptions
     ''' Reloads the training and query lists, keeping the current choices where they still exist.
     ''' </summary>
     Protected Overrides Sub LoadOptions()
-        Dim trainingID As Object = cmbTrainings.SelectedValue
         LoadCombo(cmbTrainings, MyGlobals.Training)
-        If Not IsNothing(trainingID) Then cmbTrainings.SelectedValue = trainingID
-        Dim queryID As Object = cmbQueries.SelectedValue
         LoadQueryCombo(cmbQueries, GetViewData())
-        If Not IsNothing(queryID) Then cmbQueries.SelectedValue = queryID
         SetViewOptions()
     End Sub
 
@@ -54,13 +50,6 @@ Public Class RoleViewOptions
         cmbTrainings.Enabled = optionWithTraining.Checked
         cmbQueries.Enabled = optionCustom.Checked
         QueryMaintenanceControl1.Enabled = optionCustom.Checked
-    End Sub
-
-    ''' <summary>
-    ''' The deleted query must no longer filter the list that the base refreshes next.
-    ''' </summary>
-    Private Sub QueryMaintenanceControl1_QueryDeleted(ByVal queryID As Integer) Handles QueryMaintenanceControl1.QueryDeleted
-        SetViewOptions()
     End Sub
 
 End Class

@@ -17,12 +17,8 @@ Public Class StatusViewOptions
     ''' Reloads the role and query lists, keeping the current choices where they still exist.
     ''' </summary>
     Protected Overrides Sub LoadOptions()
-        Dim roleID As Object = cmbRoles.SelectedValue
         LoadCombo(cmbRoles, MyGlobals.Role)
-        If Not IsNothing(roleID) Then cmbRoles.SelectedValue = roleID
-        Dim queryID As Object = cmbQueries.SelectedValue
         LoadQueryCombo(cmbQueries, GetViewData())
-        If Not IsNothing(queryID) Then cmbQueries.SelectedValue = queryID
         SetViewOptions()
     End Sub
 
@@ -58,13 +54,6 @@ Public Class StatusViewOptions
         cmbRoles.Enabled = optionEmployeeInRole.Checked OrElse optionTrainingForRole.Checked
         cmbQueries.Enabled = optionCustom.Checked
         QueryMaintenanceControl1.Enabled = optionCustom.Checked
-    End Sub
-
-    ''' <summary>
-    ''' The deleted query must no longer filter the list that the base refreshes next.
-    ''' </summary>
-    Private Sub QueryMaintenanceControl1_QueryDeleted(ByVal queryID As Integer) Handles QueryMaintenanceControl1.QueryDeleted
-        SetViewOptions()
     End Sub
 
 End Class

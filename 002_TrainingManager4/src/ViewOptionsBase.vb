@@ -370,12 +370,14 @@ Public Class ViewOptionsBase
     End Sub
 
     Private Sub CustomQueryAdded(ByVal queryID As Integer)
-        ' An added query refreshes the options before notifying. Deletes and edits only notify.
+        ' An added or deleted query refreshes the options before notifying, so that a deleted
+        ' query no longer filters the list. Edits only notify.
         SetViewOptions()
         RaiseViewOptionsChangedEvent()
     End Sub
 
     Private Sub CustomQueryDeleted(ByVal queryID As Integer)
+        SetViewOptions()
         RaiseViewOptionsChangedEvent()
     End Sub
 
