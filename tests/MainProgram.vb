@@ -1,4 +1,4 @@
-' New MainProgram: default settings, Db = fresh copy of the template (saved as DatabasePath); S = settings; Sql(text) runs SQL on Db (sqlite3); Start(answers...) shows frmMain as the program starts it (trial prompt answered Continue, then answers) and returns Seen; Main, View, Record, Item(name), Click(name, answers...); Dispose closes it.
+' New MainProgram: default settings, Db = fresh copy of the template (saved as DatabasePath); S = settings; Sql(text) runs SQL on Db, Sqlite(file, sql) on any file (sqlite3); Start(answers...) shows frmMain as the program starts it (trial prompt answered Continue, then answers) and returns Seen; Main, View, Record, Item(name), Click(name, answers...); Dispose closes it.
 Imports System.IO
 Imports Training_Manager_4
 
@@ -37,7 +37,12 @@ Public Class MainProgram
     End Function
 
     Public Sub Sql(text As String)
-        Using p = Process.Start(New ProcessStartInfo("sqlite3", """" & Db & """ """ & text & """") With {.UseShellExecute = False})
+        Sqlite(Db, text)
+    End Sub
+
+    ''' <summary>Runs SQL on a database file with sqlite3.</summary>
+    Public Shared Sub Sqlite(file As String, sql As String)
+        Using p = Process.Start(New ProcessStartInfo("sqlite3", """" & file & """ """ & sql & """") With {.UseShellExecute = False})
             p.WaitForExit()
         End Using
     End Sub

@@ -29,10 +29,6 @@ Public MustInherit Class RecordsTest
         Return Convert.ToString(D.ExecuteScalar(sql))
     End Function
 
-    Protected Shared Function Text(key As String) As String
-        Return Language.GetSingleTonInstance.GetDisplayText(key)
-    End Function
-
     Private _failure As Exception
 
     ''' <summary>Clicks a tool strip item (or a button), answering the modal forms it opens; raises a failure of their steps.</summary>

@@ -40,6 +40,11 @@ Public Module Modal
         End If
     End Sub
 
+    ''' <summary>The main program's display text of key, as its forms show it.</summary>
+    Public Function Text(key As String) As String
+        Return Training_Manager_4.Language.GetSingleTonInstance.GetDisplayText(key)
+    End Function
+
     Public Function AllControls(c As Control) As IEnumerable(Of Control)
         Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(AllControls(x)))
     End Function

@@ -20,7 +20,7 @@ Public Class NotifierTests
 
     Public Sub New()
         File.Copy(Path.Combine(Bin, "en-US", "TrainingManager4.mdb"), Db, True)
-        Sqlite(Db, "INSERT INTO tblEmployee(EmployeeName) VALUES ('Ann'),('Bob');" &
+        MainProgram.Sqlite(Db, "INSERT INTO tblEmployee(EmployeeName) VALUES ('Ann'),('Bob');" &
             "INSERT INTO tblTraining(TrainingName) VALUES ('First Aid'),('Forklift');" &
             "INSERT INTO tblEmployeeTraining(EmployeeID,TrainingID,ExpirationDate) VALUES " &
             "(1,1,julianday('now','localtime','start of day','-3 days')),(2,2,julianday('now','localtime','start of day','+5 days'));" &
@@ -39,12 +39,6 @@ Public Class NotifierTests
             f.Close()
         Next
         File.Delete(Db)
-    End Sub
-
-    Private Shared Sub Sqlite(file As String, sql As String)
-        Using p = Process.Start(New ProcessStartInfo("sqlite3", """" & file & """ """ & sql & """") With {.UseShellExecute = False})
-            p.WaitForExit()
-        End Using
     End Sub
 
     Private Shared Function Memo(ParamArray blocks()() As String) As String
@@ -132,7 +126,7 @@ Public Class NotifierTests
     <Fact>
     Public Sub N5_TrayClickShowsPopupWithLastMemo()
         Dim f = Start()
-        Sqlite(Db, "DELETE FROM tblEmployeeTraining;")
+        MainProgram.Sqlite(Db, "DELETE FROM tblEmployeeTraining;")
         f.GetType().GetMethod("niNotification_MouseClick", BindingFlags.Instance Or BindingFlags.NonPublic).
             Invoke(f, {f.niNotification, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
         Dim tip = Application.OpenForms.OfType(Of CustomToolTip).Single()
@@ -230,7 +224,7 @@ Public Class NotifierTests
 
     <Fact>
     Public Sub Check_DayWindowsAreInclusiveAndSkipInactiveEmployees()
-        Sqlite(Db, "INSERT INTO tblEmployee(EmployeeName,InActive) VALUES ('Cy',0),('Dee',0),('Eve',0),('Fay',1);" &
+        MainProgram.Sqlite(Db, "INSERT INTO tblEmployee(EmployeeName,InActive) VALUES ('Cy',0),('Dee',0),('Eve',0),('Fay',1);" &
             "INSERT INTO tblEmployeeTraining(EmployeeID,TrainingID,ExpirationDate) VALUES " &
             "(3,1,julianday('now','localtime','start of day')),(4,1,julianday('now','localtime','start of day','+30 days'))," &
             "(5,1,julianday('now','localtime','start of day','+31 days')),(6,1,julianday('now','localtime','start of day','-1 days'));")

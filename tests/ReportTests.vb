@@ -39,10 +39,6 @@ Public Class ReportTests
                           DataHelper.GetParameter("f", #4/1/2030#), DataHelper.GetParameter("g", #10/1/2030#))
     End Sub
 
-    Private Shared Function Text(key As String) As String
-        Return Language.GetSingleTonInstance.GetDisplayText(key)
-    End Function
-
     ''' <summary>Shows a view and lets its grid lay out, as it has by the time a user clicks.</summary>
     Private Sub Show(view As String)
         P.Click(view)

@@ -39,21 +39,11 @@ Public Class UpgradeTests
         If Directory.Exists(Dir) Then Directory.Delete(Dir, True)
     End Sub
 
-    Private Shared Sub Sqlite(file As String, sql As String)
-        Using pr = Process.Start(New ProcessStartInfo("sqlite3", """" & file & """ """ & sql & """") With {.UseShellExecute = False})
-            pr.WaitForExit()
-        End Using
-    End Sub
-
     ''' <summary>The rows of a query on a file, through the program's own DataHelper: values joined by ":", rows by "|".</summary>
     Private Shared Function Rows(file As String, sql As String) As String
         Assert.True(IO.File.Exists(file), file)
         Dim t = New DataHelper(New ConnectionInfo(file).ConnectionString).ExecuteDatatable(sql)
         Return String.Join("|", t.Rows.Cast(Of DataRow).Select(Function(r) String.Join(":", r.ItemArray.Select(Function(v) If(TypeOf v Is Date, CDate(v).ToString("yyyy-MM-dd"), v.ToString())))))
-    End Function
-
-    Private Shared Function Text(key As String) As String
-        Return Language.GetSingleTonInstance.GetDisplayText(key)
     End Function
 
     ''' <summary>Works the upgrade dialog as a user: browses the original (unless given) and the new file, runs beforeUpgrade, then Upgrade;
@@ -90,7 +80,7 @@ Public Class UpgradeTests
 
     Private Sub MakeTm3()
         File.Copy(Path.Combine(MainProgram.Bin, "new_TrainingManagerMDB"), Old)
-        Sqlite(Old, Tm3Rows)
+        MainProgram.Sqlite(Old, Tm3Rows)
     End Sub
 
     <Fact>
@@ -116,7 +106,7 @@ Public Class UpgradeTests
 
     <Fact>
     Public Sub M9_Tm2_OpenAndAccept000442_CopiesRecordsKeywordsAndExtraFields()
-        Sqlite(Old, Tm2 & Tm2Config)
+        MainProgram.Sqlite(Old, Tm2 & Tm2Config)
         Dim steps As New List(Of Boolean)
         P.Start()
         Dim seen = Click(P.Main.mnuOpenDatabase, Old, DialogResult.Yes, Dialog(False, steps), [New], DialogResult.OK)
@@ -149,7 +139,7 @@ Public Class UpgradeTests
 
     <Fact>
     Public Sub M9_Checks_UnreadableTm2ConfigurationGives454_DialogStaysOpen()
-        Sqlite(Old, Tm2)
+        MainProgram.Sqlite(Old, Tm2)
         Dim steps As New List(Of Boolean)
         Dim seen = ToolsUpgrade(steps)
 
@@ -161,7 +151,7 @@ Public Class UpgradeTests
     ' CreateDB.CreateDatabase throws rather than return False, so its error is shown in place of 000407.
     <Fact>
     Public Sub M9_Checks_FailedCreationIsShown_DialogStaysOpen()
-        Sqlite(Old, Tm2 & Tm2Config)
+        MainProgram.Sqlite(Old, Tm2 & Tm2Config)
         Dim steps As New List(Of Boolean)
         Dim seen = ToolsUpgrade(steps, Sub() Directory.Delete(Path.GetDirectoryName([New])))
 
@@ -183,7 +173,7 @@ Public Class UpgradeTests
 
     <Fact>
     Public Sub Tm2_QualificationsMatchNamesIgnoringCase_DatesKept_NoDateNoHistory_UnknownNamesDropped()
-        Sqlite(Old, Tm2 & Tm2Config & "INSERT INTO Employees(EmployeeName) VALUES ('Bob'); INSERT INTO EmployeeTraining(EmployeeName,Training) VALUES ('BOB','forklift');")
+        MainProgram.Sqlite(Old, Tm2 & Tm2Config & "INSERT INTO Employees(EmployeeName) VALUES ('Bob'); INSERT INTO EmployeeTraining(EmployeeName,Training) VALUES ('BOB','forklift');")
         ToolsUpgrade(New List(Of Boolean))
 
         Assert.Equal("1:1:2024-01-10:2099-01-10:ok|2:1:::", Rows([New], "SELECT * FROM tblEmployeeTraining ORDER BY EmployeeID"))
