@@ -62,7 +62,7 @@ Public Class Main_RecordEvents
     End Sub
 
     <Fact>
-    Public Sub M41_EmailAttendees_NoServer000267_NoSender000465_Sent_MailProgram000272()
+    Public Sub M41_EmailAttendees_NoServer000267_NoSender000465_Sent_MailProgramGetsDraft()
         Dim v = ShowEvents()
         D.ExecuteNonQuery("INSERT INTO tblTrainingEventEmployee VALUES (1,1)")
         Using smtp As New Smtp
@@ -86,46 +86,39 @@ Public Class Main_RecordEvents
             Assert.Contains("From: tm@example.org", mail)
             Assert.Contains("Subject: " & String.Format(Text("000269"), "First Aid", #4/1/2030#.ToShortDateString()), mail)
         End Using
-        ' This host's runtime hands a mailto: link to no mail program, so the program reports 000272.
-        Dim tried = Press(v.TrainingEventDetailsInfoPanel1.btnEmailAttendees, Work(Of frmEmailAttendees)(Sub(d) d.btnAlternateEmail.PerformClick()), DialogResult.OK)
-        Assert.Contains(Text("000272").Split("{"c)(0), tried(1))
+        Dim draft = Main_Startup.Opened(Sub() Press(v.TrainingEventDetailsInfoPanel1.btnEmailAttendees, Work(Of frmEmailAttendees)(Sub(d) d.btnAlternateEmail.PerformClick())))
+        Assert.StartsWith("mailto:ann@example.org?subject=" & String.Format(Text("000269"), "First Aid", #4/1/2030#.ToShortDateString()), draft)
     End Sub
 
     <Fact>
     Public Sub M42_M43_M44_AddOpenDeleteAttachment()
-        Dim store = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "att_" & Guid.NewGuid().ToString("N"))).FullName
+        Dim dir = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "att_" & Guid.NewGuid().ToString("N"))).FullName
         Try
-            D.ExecuteNonQuery("UPDATE tblSettings SET AttachmentsPath = ?", DataHelper.GetParameter("p", store, False))
+            ' No attachment folder is set, so the default one holds the copies.
+            Dim store = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "TrainingManager", "Attachments")
             Rows()
             P.Start()
-            ' An executable attachment runs when it is handed on, and writes down the path it was given.
-            Dim source = Path.Combine(store, "notes.sh"), ran = Path.Combine(store, "ran")
-            File.WriteAllText(source, "#!/bin/sh" & vbLf & "echo ""$0"" > " & ran & vbLf)
-            Process.Start("chmod", "+x " & source).WaitForExit()
+            Dim source = Path.Combine(dir, "notes.txt")
+            File.WriteAllText(source, "notes")
             Dim v = P.Main.EmployeeView1, tab = v.AttachmentsInfoPanel1
             Press(v.navBtnAttachments)
             Press(tab.btnAdd, source)
-            Dim copy = Path.Combine(store, "Employee", "1", "notes.sh")
+            Dim copy = Path.Combine(store, "Employee", "1", "notes.txt")
             Assert.True(File.Exists(copy))
-            Assert.Equal("0,1,notes.sh," & Path.Combine("Employee", "1", "notes.sh"), String.Join(",", D.ExecuteDataRow("SELECT ViewID,ParentRecordID,FileName,RelativePath FROM tblAttachments").ItemArray))
-            Assert.Equal({"notes.sh"}, Column(tab, "FileName"))
+            Assert.Equal("0,1,notes.txt," & Path.Combine("Employee", "1", "notes.txt"), String.Join(",", D.ExecuteDataRow("SELECT ViewID,ParentRecordID,FileName,RelativePath FROM tblAttachments").ItemArray))
+            Assert.Equal({"notes.txt"}, Column(tab, "FileName"))
 
-            Assert.Empty(Press(tab.btnView))
-            Dim limit = Now.AddSeconds(10)
-            While Not File.Exists(ran) AndAlso Now < limit
-                Threading.Thread.Sleep(50)
-            End While
-            Assert.Equal(copy, File.ReadAllText(ran).Trim())
+            Assert.Equal(copy, Main_Startup.Opened(Sub() Assert.Empty(Press(tab.btnView))))
             File.Move(copy, copy & ".away")
             Assert.Contains("The attachment at " & copy & " does not exist", Press(tab.btnView, DialogResult.OK).Single())
             File.Move(copy & ".away", copy)
 
-            Assert.Contains(String.Format(Text("000525"), vbLf, "notes.sh"), Press(tab.btnDelete, DialogResult.Yes).Single().Replace(vbCr, ""))
+            Assert.Contains(String.Format(Text("000525"), vbLf, "notes.txt"), Press(tab.btnDelete, DialogResult.Yes).Single().Replace(vbCr, ""))
             Assert.Equal("0", Q("SELECT COUNT(*) FROM tblAttachments"))
             Assert.Empty(Column(tab, "FileName"))
             Assert.False(File.Exists(copy))
         Finally
-            Directory.Delete(store, True)
+            Directory.Delete(dir, True)
         End Try
     End Sub
 

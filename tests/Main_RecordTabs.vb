@@ -27,8 +27,9 @@ Public Class Main_RecordTabs
         SelectRow(1)
         Dim v = P.Main.EmployeeView1
         Press(v.navBtnTraining)
-        Dim names As New List(Of String)
+        Dim names As New List(Of String), okInside As Boolean
         Press(v.EmployeeTrainingInfoPanel1.btnAdd, Work(Of frmAddEmployeeTraining)(Sub(d)
+                                                       okInside = d.panelOkCancel.ClientRectangle.Contains(d.btnOK.Bounds) AndAlso d.ClientRectangle.Contains(d.panelOkCancel.Bounds)
                                                        d.btnSelect.PerformClick()
                                                        Dim c = d.AddEmployeeTrainingControl1
                                                        names.AddRange(c.CheckedListBoxTraining.Items.Cast(Of Object).Select(Function(i) c.CheckedListBoxTraining.GetItemText(i)))
@@ -37,6 +38,7 @@ Public Class Main_RecordTabs
                                                        c.cbApplyDateToAll.Checked = True
                                                        d.btnOK.PerformClick()
                                                    End Sub))
+        Assert.True(okInside)
         Assert.Equal({"Crane", "Forklift"}, names)
         Assert.Equal({"Crane", "First Aid"}, Column(v.EmployeeTrainingInfoPanel1, "TrainingName").OrderBy(Function(x) x))
         Assert.Equal("2,3,2025-01-01,2025-01-31", Table("SELECT EmployeeID,TrainingID,DateQualified,ExpirationDate FROM tblEmployeeTraining WHERE TrainingID = 3"))

@@ -3,7 +3,7 @@ Imports System.Reflection
 Imports Training_Manager_4
 
 ''' <summary>
-''' The main program's start-up jobs M1, M2, M5-M8, M10, M50, M63, M64, M66 and M67 of issue 3.
+''' The main program's start-up jobs M1, M2, M5-M8, M10, M50, M63-M66 and M67 of issue 3.
 ''' </summary>
 Public Class Main_Startup
 
@@ -72,6 +72,25 @@ Public Class Main_Startup
             p.Start()
             Assert.Contains("0 days remaining", p.Seen.Single())
             Assert.True(p.Main.IsDisposed)
+        End Using
+        ' On the last trial day Continue ends the program: no database is opened.
+        Using p As New MainProgram
+            p.S.FirstDate = Today.AddDays(-13)
+            p.Start()
+            Assert.Contains("1 days remaining", p.Seen.Single())
+            Assert.True(p.Main.IsDisposed)
+            Assert.Null(p.Main.Employee)
+        End Using
+        ' A start that saves settings it never set (as one that exits early does) keeps their defaults.
+        Using p As New MainProgram
+            For Each config In Directory.GetFiles(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "user.config", SearchOption.AllDirectories)
+                File.Delete(config)
+            Next
+            p.S.Reload()
+            p.S.Save()
+            p.S.Reload()
+            Assert.True(p.S.ToolTips)
+            Assert.Equal(14, Activation.DemoDays())
         End Using
     End Sub
 
@@ -161,7 +180,7 @@ Public Class Main_Startup
 
     ''' <summary>The file a host got: the desktop opener (xdg-open, for Process.Start) and Mono's help viewer (for Help.ShowHelp)
     ''' are a script here that writes its argument to the file.</summary>
-    Private Shared Function Opened(action As Action) As String
+    Friend Shared Function Opened(action As Action) As String
         Dim dir = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "tm4host_" & Guid.NewGuid().ToString("N"))).FullName
         Dim script = Path.Combine(dir, "xdg-open"), written = Path.Combine(dir, "written"), oldPath = Environment.GetEnvironmentVariable("PATH")
         File.WriteAllText(script, "#!/bin/sh" & vbLf & "echo ""$@"" > " & written & vbLf)
@@ -183,14 +202,16 @@ Public Class Main_Startup
     End Function
 
     <Fact>
-    Public Sub M63_HelpContentsOpensManual_WithoutItSaysNotFound_M64_PanelHelpPassesItsPage()
+    Public Sub M63_HelpContentsOpensManual_WithoutItSaysNotFound_M64_PanelHelpPassesItsPage_M65_WebPagesOpen()
         Dim manual = Path.Combine(MainProgram.Bin, "manual.chm")
         Using p As New MainProgram
             p.Sql(Rows)
             p.Start()
             Assert.Equal(manual, Opened(Sub() Assert.Empty(p.Click("mnuHelpContents"))))
             Dim heading = CType(p.View.GetDetailsInfoPanel1(), EmployeeDetailsInfoPanel).InfoPanelHeadingControl1
-            Assert.Equal("Manual.chm::/AddANewEmployee.htm", Opened(AddressOf heading.btnHelpSpecific.PerformClick))
+            Assert.Equal(manual & "::/AddANewEmployee.htm", Opened(AddressOf heading.btnHelpSpecific.PerformClick))
+            Assert.Equal("http://www.vendor.example/support/", Opened(Sub() Assert.Empty(p.Click("mnuTechnicalSupport"))))
+            Assert.Equal("http://www.vendor.example/company/contactus.aspx", Opened(Sub() Assert.Empty(p.Click("mnuContactUs"))))
             File.Move(manual, manual & ".away")
             Try
                 Assert.Contains("The help file cannot be found", p.Click("mnuHelpContents", DialogResult.OK).Single())
@@ -211,11 +232,12 @@ Public Class Main_Startup
     Public Sub M66_AboutShowsVersionActivationAndDatabase_VersionLogAndEasterEgg()
         Using p As New MainProgram
             p.Start()
-            Dim egg As Boolean
+            Dim egg As Boolean, folder As String = Nothing
             Dim about As Action(Of Form) =
                 Sub(f)
                     Dim a = CType(f, frmAbout), nonPublic = BindingFlags.Instance Or BindingFlags.NonPublic
                     GetType(LinkLabel).GetMethod("OnLinkClicked", nonPublic).Invoke(a.llblVersionLog, {New LinkLabelLinkClickedEventArgs(a.llblVersionLog.Links(0))})
+                    folder = Opened(Sub() GetType(LinkLabel).GetMethod("OnLinkClicked", nonPublic).Invoke(a.llblDatabaseLocation, {New LinkLabelLinkClickedEventArgs(a.llblDatabaseLocation.Links(0))}))
                     HoldShiftCtrlAlt(True)
                     Try
                         GetType(Control).GetMethod("OnMouseDoubleClick", nonPublic).Invoke(a.LogoPictureBox, {New MouseEventArgs(MouseButtons.Right, 2, 5, 5, 0)})
@@ -231,6 +253,7 @@ Public Class Main_Startup
             Assert.Contains("Version " & Training_Manager_4.My.MyProject.Application.Info.Version.ToString(), seen(0))
             Assert.Contains("This product has not been activated", seen(0))
             Assert.Contains(p.Db, seen(0))
+            Assert.Equal(Path.GetDirectoryName(p.Db), folder)
             Assert.Contains(Training_Manager_4.My.Resources.VersionLog, seen(1))
             Assert.True(egg)
         End Using
@@ -260,13 +283,15 @@ Public Class Main_Startup
             p.Click("mnuPaste")
             Assert.Equal("Smith Smith", tb.Text)
 
-            ' No Undo here: outside Windows a ComboBox keeps no undo buffer, so Win32API.Undo leaves it as it is.
             Dim cb = Modal.AllControls(panel).OfType(Of hgComboBox).Single().ComboBox1
             cb.Focus()
             cb.Text = "Night"
             p.Click("mnuSelectAll")
             p.Click("mnuCut")
             Assert.Equal("", cb.Text)
+            p.Click("mnuUndo")
+            Assert.Equal("Night", cb.Text)
+            p.Click("mnuSelectAll")
             p.Click("mnuPaste")
             p.Click("mnuPaste")
             Assert.Equal("NightNight", cb.Text)

@@ -137,19 +137,21 @@ Public Class NotifierTests
 
     <Fact>
     Public Sub N6_DisableAndEnableChangeSettingMenuAndIconAndLast()
+        ' The three tray icons are told apart by their plain colour.
+        Assert.Equal(3, {Res.TM4_tray, Res.TM4_tray_notification, Res.TM4_tray_refresh}.Where(Function(i) i.Width = 16 AndAlso i.Height = 16).Select(Function(i) i.ToBitmap().GetPixel(8, 8)).Distinct().Count())
         Dim f = Start()
         f.EnableToolStripMenuItem.PerformClick()
         Assert.Equal({"False", "False", "Enable"}, {S.Enabled.ToString(), f.tmrNotification.Enabled.ToString(), f.EnableToolStripMenuItem.Text})
-        Assert.Equal(Res.TM4_tray_notification.Size, f.niNotification.Icon.Size)
+        Assert.Equal(Res.TM4_tray_notification.ToBitmap().GetPixel(8, 8), f.niNotification.Icon.ToBitmap().GetPixel(8, 8))
         f.Close()
         S.Reload()
         f = Start()
         Assert.Equal({"False", "False", "Enable"}, {S.Enabled.ToString(), f.tmrNotification.Enabled.ToString(), f.EnableToolStripMenuItem.Text})
-        Assert.Equal(Res.TM4_tray_notification.Size, f.niNotification.Icon.Size)
+        Assert.Equal(Res.TM4_tray_notification.ToBitmap().GetPixel(8, 8), f.niNotification.Icon.ToBitmap().GetPixel(8, 8))
         f.EnableToolStripMenuItem.PerformClick()
         S.Reload()
         Assert.Equal({"True", "True", "Disable"}, {S.Enabled.ToString(), f.tmrNotification.Enabled.ToString(), f.EnableToolStripMenuItem.Text})
-        Assert.Equal(Res.TM4_tray.Size, f.niNotification.Icon.Size)
+        Assert.Equal(Res.TM4_tray.ToBitmap().GetPixel(8, 8), f.niNotification.Icon.ToBitmap().GetPixel(8, 8))
     End Sub
 
     <Fact>
@@ -198,8 +200,11 @@ Public Class NotifierTests
 
     <Fact>
     Public Sub N9_ExitEndsTheNotifier()
-        Dim f = RunMain({})
+        ' The tray icon is gone before the program exits (Mono's finalizer of a live one crashes it).
+        Dim iconGone As Boolean
+        Dim f = RunMain({}, Sub(m) AddHandler m.FormClosing, Sub() iconGone = m.niNotification.Icon Is Nothing)
         Assert.True(f.IsDisposed)
+        Assert.True(iconGone)
         Assert.Empty(Application.OpenForms.OfType(Of MainForm))
     End Sub
 

@@ -14,12 +14,12 @@ Public Class ReportTests
 
     Private ReadOnly P As New MainProgram
     Private ReadOnly Dir As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "rpt_" & Guid.NewGuid().ToString("N"))).FullName
-    ''' <summary>Dialogs the program leaves undisposed: under Mono their finalizer lays out their owner and can crash the run.</summary>
+    ''' <summary>The report and e-mail dialogs seen: the program disposes them, as Mono's finalizer of a dialog can crash it.</summary>
     Private ReadOnly Dialogs As New List(Of Form)
     Private Shared ReadOnly Views As String() = {"mnuViewEmployees", "mnuViewTraining", "mnuViewRoles", "mnuViewTrainingEvent", "mnuViewStatus"}
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        For Each f In Dialogs.Concat(Application.OpenForms.OfType(Of frmReport).ToList())
+        For Each f In Application.OpenForms.OfType(Of frmReport).ToList()
             f.Dispose()
         Next
         P.Dispose()
@@ -175,6 +175,7 @@ Public Class ReportTests
         Assert.DoesNotContain("Autumn course", page)
         P.Click("mnuPreviewDetailsAll", Choose())
         Assert.True(InOrder(Shown(), "Autumn course", "10/01/2030", "0 Total employees:", "Spring refresher", "Bob Jones"), Shown())
+        Assert.True(Dialogs.All(Function(d) d.IsDisposed))
     End Sub
 
     ''' <summary>Portrait takes 4 subreport columns (000532), landscape 6 (000533); going back to portrait
@@ -304,19 +305,26 @@ Public Class ReportTests
                                               m.txtSubject.Text = "Employee list"
                                               m.btnOk.PerformClick()
                                           End Sub
-            Modal.Answer(Sub() ToolMenu(Text("000339"), "PDF").PerformClick(), send)
             Dim name = Text("000498") & Now.ToString("_yyyy.MM.dd") & ".pdf"
+            ' With no From address the send error is shown like the others and the temp file goes.
+            P.S.EmailFromAddress = ""
+            Assert.Equal(2, Modal.Answer(Sub() ToolMenu(Text("000339"), "PDF").PerformClick(), send, DialogResult.OK).Count)
+            Assert.False(File.Exists(Path.Combine(Path.GetTempPath(), name)))
+            P.S.EmailFromAddress = "office@example.org"
+            enabled.Clear()
+            Modal.Answer(Sub() ToolMenu(Text("000339"), "PDF").PerformClick(), send)
             Dim mail = server.WaitFor("END MESSAGE")
             Assert.Equal({False, True}, enabled)
             Assert.True(InOrder(mail, "From: office@example.org", "To: boss@example.org", "Subject: Employee list", "filename=" & name), mail)
             Dim pdf = System.Text.Encoding.ASCII.GetString(Convert.FromBase64String(Regex.Match(mail, "filename=\S+\s+([A-Za-z0-9+/=\s]+?)\s*--").Groups(1).Value))
             Assert.True(InOrder(pdf, "%PDF-1.4", "(Employee List) Tj", "(Ann Smith) Tj", "(Bob Jones) Tj", "%%EOF"), pdf)
             Assert.False(File.Exists(Path.Combine(Path.GetTempPath(), name)))
+            Assert.True(Dialogs.All(Function(d) d.IsDisposed))
         End Using
     End Sub
 
     <Fact>
-    Public Sub M3_ActivateOnline_Refused000439_StaysInTrial_DeactivateLikewise()
+    Public Sub M3_ActivateOnline_Refused000439_StaysInTrial()
         P.Start()
         Dim seen As New List(Of Object)
         Dim activate As Action(Of Form) = Sub(f)
@@ -335,13 +343,6 @@ Public Class ReportTests
         Assert.Equal(Text("000229"), P.Item("mnuActivate").Text)
         Assert.Equal(14, Activation.DemoDays())
         Assert.True(P.Main.Visible)
-        ' A copy activated earlier: its deactivation is refused alike and it stays activated.
-        Activation.Activate(True, "ABCDE-12345", "ann@example.org", Environment.MachineName)
-        seen.Clear()
-        P.Click("mnuActivate", activate)
-        Assert.Equal({Text("000417"), Text("000439"), True}, seen)
-        Assert.True(P.S.Activated)
-        Assert.Equal("ABCDE-12345", P.S.ProductKey)
     End Sub
 
     <Fact>

@@ -37,6 +37,7 @@ Public Class MainForm
                         GetNotifications()
                     End If
                 Case "ExitToolStripMenuItem"
+                    niNotification.Dispose()
                     Application.Exit()
                 Case "LaunchTrainingManagerToolStripMenuItem"
                     Dim dbFilePath As String = Utilities.GetApplicationRootPath(True)
@@ -73,6 +74,7 @@ Public Class MainForm
             ' rest of Load from running during shutdown.
             If MainEntry.reqtype = MainEntry.RequestType.AutoStartup Then
                 If My.Settings.RunOnOSStartUp = False Then
+                    niNotification.Dispose()
                     Application.Exit()
                     Exit Sub
                 End If

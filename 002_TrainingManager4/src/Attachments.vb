@@ -51,7 +51,7 @@ Public Class Attachments
         If String.IsNullOrEmpty(settingsAttachmentsFolder) OrElse Not Directory.Exists(settingsAttachmentsFolder) Then
             settingsAttachmentsFolder = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)
 
-            settingsAttachmentsFolder = Path.Combine(settingsAttachmentsFolder, "TrainingManager\Attachments")
+            settingsAttachmentsFolder = Path.Combine(settingsAttachmentsFolder, "TrainingManager", "Attachments")
         End If
 
         Return settingsAttachmentsFolder

@@ -88,6 +88,7 @@ Public Class EmployeeView
                     rpt = New ReportingInterface(Utilities.ReportType.All, Utilities.CatagoryType.Employee, Utilities.ReportFilename.EmployeeDetails, Me)
                 End If
                 rpt.ShowDialog()
+                rpt.Dispose()
             Case DialogResult.OK
                 EnableDisableControlsAsPerValidation(False)
             Case DialogResult.Cancel

@@ -28,7 +28,7 @@ Public Class HelpManager
     If PageName Is Nothing Then PageName = "StartHere"
     PageName = String.Format("{0}.htm", PageName)
     Try
-      Help.ShowHelp(frmMain, "Manual.chm", PageName)
+      Help.ShowHelp(frmMain, System.IO.Path.Combine(Application.StartupPath, "manual.chm"), PageName)
     Catch ex As Exception
       MsgBox(ex.Message, MsgBoxStyle.Exclamation)
     End Try

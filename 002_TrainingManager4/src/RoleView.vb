@@ -52,6 +52,7 @@ Public Class RoleView
             reportInterface = New ReportingInterface(Utilities.ReportType.All, Utilities.CatagoryType.Role, Utilities.ReportFilename.RoleDetails, Me)
         End If
         reportInterface.ShowDialog() 'show dialog box
+        reportInterface.Dispose()
     End Sub
 
     Friend Overrides Sub ExportList()

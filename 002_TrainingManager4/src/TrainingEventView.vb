@@ -41,6 +41,7 @@ Public Class TrainingEventView
             Utilities.ReportFilename.TrainingEventDetails, CType(Me, ViewBase))
         End If
         reporter.ShowDialog()
+        reporter.Dispose()
 
     End Sub
 

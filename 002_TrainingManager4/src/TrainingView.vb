@@ -81,6 +81,7 @@ Public Class TrainingView
             report = New ReportingInterface(Utilities.ReportType.All, Utilities.CatagoryType.Training, Utilities.ReportFilename.TrainingDetails, Me)
         End If
         report.ShowDialog()
+        report.Dispose()
     End Sub
 
     ''' <summary>

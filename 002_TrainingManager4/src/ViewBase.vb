@@ -739,6 +739,9 @@ Partial Public Class ViewBase
     Private ActiveBindingIndex As Integer = -1
     Private BindingReset As Boolean = False
     Private bAddingNew As Boolean = False
+    ' Set while the currency manager refreshes: Mono's Refresh raises PositionChanged again, and
+    ' rebuilds the grid's rows, so after a position change it runs once the grid is done with it.
+    Private bRefreshing As Boolean = False
 
     ''' <summary>
     ''' The flag stays set until a PositionChanged event sees a non-null current item.
@@ -764,6 +767,7 @@ Partial Public Class ViewBase
 
     Private Sub parentBindingSource_PositionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles _parentBindingSource.PositionChanged
         Utilities.DBugPrint("Position: " & _parentBindingSource.Position)
+        If bRefreshing Then Exit Sub
 
         ' This puts the moved item back at its new index, drops the pending edit and refreshes the
         ' grid. The restore itself raises PositionChanged again, which this branch then skips
@@ -772,7 +776,7 @@ Partial Public Class ViewBase
             Utilities.DBugPrint("Canceling Position Change")
             _parentBindingSource.Position = BindingIndex
             _parentBindingSource.CancelEdit()
-            _parentBindingSource.CurrencyManager.Refresh()
+            RefreshCurrencyManager()
             BindingIndex = -1
             Exit Sub
         End If
@@ -801,7 +805,7 @@ Partial Public Class ViewBase
                             ActiveBindingIndex = Me.ViewBindingSource.Position
                             ' The data source is expected to be the DataSet set by RefreshData.
                             If CType(_parentBindingSource.DataSource, DataSet).HasChanges Then
-                                _parentBindingSource.CurrencyManager.Refresh()
+                                Me.BeginInvoke(New MethodInvoker(AddressOf RefreshCurrencyManager))
                             End If
                         End If
                     Else
@@ -816,6 +820,12 @@ Partial Public Class ViewBase
             End If
         End If
 
+    End Sub
+
+    Private Sub RefreshCurrencyManager()
+        bRefreshing = True
+        _parentBindingSource.CurrencyManager.Refresh()
+        bRefreshing = False
     End Sub
 #End Region
 

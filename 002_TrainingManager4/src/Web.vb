@@ -10,11 +10,11 @@ Public Class Web
     Private Const Activating_Product As String = "Training Manager 4"
 
     Public Shared Sub OpenContactUsPage()
-        System.Diagnostics.Process.Start(contact_us)
+        Process.Start(contact_us)
     End Sub
 
     Public Shared Sub OpenTechSupportPage()
-        System.Diagnostics.Process.Start(tech_support)
+        Process.Start(tech_support)
     End Sub
 
     Public Shared Function ActivateProduct(productKey As String, emailAddress As String, machineName As String, blnActivate As Boolean) As String

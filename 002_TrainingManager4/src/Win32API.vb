@@ -18,16 +18,28 @@ Public Class Win32API
         Return Control.FromChildHandle(hWnd)
     End Function
 
+    ''' <summary>A ComboBox keeps no undo buffer that WinForms exposes, so its text before and after the last Cut or
+    ''' Paste is kept here; Undo restores it while the combo still shows the edited text.</summary>
+    Private Shared _undoCombo As ComboBox, _undoText As String, _editedText As String
+
     Public Shared Sub Undo(ByVal hWnd As IntPtr)
         Dim tb As TextBoxBase = TryCast(GetFrameWorkControl(hWnd), TextBoxBase)
         If tb IsNot Nothing Then tb.Undo()
+        If tb Is Nothing AndAlso CanUndo(hWnd) Then _undoCombo.Text = _undoText : _undoCombo = Nothing
     End Sub
 
-    ''' <summary>A ComboBox keeps no undo buffer that WinForms exposes, so only a text box can undo.</summary>
     Public Shared Function CanUndo(ByVal hWnd As IntPtr) As Boolean
         Dim tb As TextBoxBase = TryCast(GetFrameWorkControl(hWnd), TextBoxBase)
+        If _undoCombo IsNot Nothing AndAlso _undoCombo Is GetFrameWorkControl(hWnd) Then Return _undoCombo.Text = _editedText
         Return tb IsNot Nothing AndAlso tb.CanUndo
     End Function
+
+    Private Shared Sub ReplaceSelection(ByVal cb As ComboBox, ByVal text As String)
+        _undoCombo = cb
+        _undoText = cb.Text
+        cb.SelectedText = text
+        _editedText = cb.Text
+    End Sub
 
     Public Shared Sub Copy(ByVal hWnd As IntPtr)
         Dim ctrl As Control = GetFrameWorkControl(hWnd)
@@ -44,7 +56,7 @@ Public Class Win32API
             CType(ctrl, TextBoxBase).Cut()
         ElseIf TypeOf ctrl Is ComboBox AndAlso CType(ctrl, ComboBox).SelectionLength > 0 Then
             Copy(hWnd)
-            CType(ctrl, ComboBox).SelectedText = ""
+            ReplaceSelection(CType(ctrl, ComboBox), "")
         End If
     End Sub
 
@@ -53,7 +65,7 @@ Public Class Win32API
         If TypeOf ctrl Is TextBoxBase Then
             CType(ctrl, TextBoxBase).Paste()
         ElseIf TypeOf ctrl Is ComboBox AndAlso Clipboard.ContainsText() Then
-            CType(ctrl, ComboBox).SelectedText = Clipboard.GetText()
+            ReplaceSelection(CType(ctrl, ComboBox), Clipboard.GetText())
         End If
     End Sub
 

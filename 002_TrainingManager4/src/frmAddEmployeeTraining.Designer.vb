@@ -43,7 +43,6 @@ Partial Class frmAddEmployeeTraining
         '
         'panelOkCancel
         '
-        Me.panelOkCancel.AutoSize = True
         Me.panelOkCancel.Controls.Add(Me.lblLine)
         Me.panelOkCancel.Controls.Add(Me.btnBack)
         Me.panelOkCancel.Controls.Add(Me.btnCancel)
@@ -185,7 +184,6 @@ Partial Class frmAddEmployeeTraining
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.AutoSize = True
         Me.BackColor = System.Drawing.Color.White
         Me.CancelButton = Me.btnCancel
         Me.ClientSize = New System.Drawing.Size(497, 385)

@@ -129,7 +129,7 @@ Public Class frmEmailAttendees
 
             ' {0} in the body is "%0D%0A" here because a mailto body is a URL, so a line break
             ' must be percent-encoded rather than sent as a raw CRLF.
-            System.Diagnostics.Process.Start( _
+            Process.Start( _
             String.Format("mailto:{0}?subject={1}&body={2}", _
             RecipientsStringSB.ToString(), _
             String.Format(Template, txtTrainingName.Text, txtTrainingEventDate.Text), _

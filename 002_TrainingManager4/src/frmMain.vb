@@ -178,9 +178,10 @@ Partial Public Class frmMain
                 Case Windows.Forms.DialogResult.OK
                     ShowActivationDialog(False)
                 Case Windows.Forms.DialogResult.Cancel
-                    ' Cancel closes the form here. The caller also closes it when the result is
-                    ' False.
+                    ' Cancel closes the form here and ends the program. The caller also closes it
+                    ' when the result is False.
                     Me.Close()
+                    Return False
             End Select
         End Using
 

@@ -161,6 +161,7 @@ Public Class frmReport
         Dim myEmail As New frmSendEmail
         myEmail.AddAttachment(filePath, fileName)
         myEmail.ShowDialog()
+        myEmail.Dispose()
     End Sub
     ''' <summary>
     ''' Returns year.month.day with month and day padded to two digits. For example, month 3 and day

@@ -91,7 +91,6 @@ Public Class frmSendEmail
         msg.Subject = txtSubject.Text
         msg.Body = txtBody.Text
         msg.To.Add(txtToAddress.Text)
-        msg.From = New MailAddress(My.Settings.EmailFromAddress)
         ' The attachment opens the file, so it has to be disposed before the file can be deleted
         ' below.
         msg.Attachments.Add(New Attachment(Me._Attachments(0).Path))
@@ -100,6 +99,7 @@ Public Class frmSendEmail
         If Validation.EmailValidation(txtToAddress) Then
             If Not String.IsNullOrEmpty(txtToAddress.Text.Trim) Then
                 Try
+                    msg.From = New MailAddress(My.Settings.EmailFromAddress)
                     smtp.Send(msg)
                 Catch ex As Exception
                     MsgBox(ex.Message)

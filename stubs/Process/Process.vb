@@ -2,8 +2,10 @@
 ' Windows. GetProcessesByName: Mono names another process after its runtime ("mono-sgen"), not after
 ' the program it runs, so here a process counts when its runtime command line runs <name>.exe, and
 ' this process when its entry program is <name>.exe. Start(file): Mono runs a document as a program
-' ("Access denied"), so a file that cannot run goes, as in the Windows shell, to the desktop's opener
-' (xdg-open). Everything else is System.Diagnostics.Process.
+' ("Access denied") and finds no program for a URL or mailto: address ("Cannot find the specified
+' file"), so a file that cannot run, a URL or an address goes, as in the Windows shell, to the
+' desktop's opener (xdg-open). Start("Explorer.exe", folder): the Windows shell is not here, so the
+' folder goes to xdg-open in its place. Everything else is System.Diagnostics.Process.
 Public Class Process
     Inherits System.Diagnostics.Process
 
@@ -32,9 +34,16 @@ Public Class Process
     Public Shared Overloads Function Start(ByVal fileName As String) As System.Diagnostics.Process
         Try
             Return System.Diagnostics.Process.Start(fileName)
-        Catch ex As ComponentModel.Win32Exception When IO.Directory.Exists("/proc/self") AndAlso IO.File.Exists(fileName)
+        Catch ex As ComponentModel.Win32Exception When IO.Directory.Exists("/proc/self") AndAlso (IO.File.Exists(fileName) OrElse Text.RegularExpressions.Regex.IsMatch(fileName, "^[A-Za-z][A-Za-z0-9+.-]*:"))
             Return System.Diagnostics.Process.Start("xdg-open", """" & fileName & """")
         End Try
+    End Function
+
+    Public Shared Overloads Function Start(ByVal fileName As String, ByVal arguments As String) As System.Diagnostics.Process
+        If IO.Directory.Exists("/proc/self") AndAlso String.Equals(fileName, "Explorer.exe", StringComparison.OrdinalIgnoreCase) Then
+            Return System.Diagnostics.Process.Start("xdg-open", """" & arguments & """")
+        End If
+        Return System.Diagnostics.Process.Start(fileName, arguments)
     End Function
 
 End Class

@@ -14,6 +14,17 @@ Namespace My
             End Get
         End Property
 
+        ''' <summary>
+        ''' Mono saves a setting that still has its default value as an empty value, so each is set
+        ''' to its value first.
+        ''' </summary>
+        Public Overrides Sub Save()
+            For Each p As Global.System.Configuration.SettingsProperty In Me.Properties
+                Me(p.Name) = Me(p.Name)
+            Next
+            MyBase.Save()
+        End Sub
+
         <Global.System.Configuration.UserScopedSetting(), Global.System.Configuration.DefaultSettingValue("")> _
         Public Property DBFilePath() As String
             Get
