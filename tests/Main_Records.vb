@@ -107,6 +107,7 @@ Public Class Main_Records
     <Fact>
     Public Sub M12_SelectRecord_DetailsAndTabsFollow_Navigator()
         Rows()
+        D.ExecuteNonQuery("INSERT INTO tblTrainingEvent(TrainingID,TrainingEventName) VALUES (2,'Course')")
         P.Start()
         Dim v = P.Main.EmployeeView1
         SelectRow(1)
@@ -122,6 +123,17 @@ Public Class Main_Records
         Press(v.EmployeeDetailsInfoPanel1.BindingNavigatorMoveNextItem1)
         Assert.Equal("Bob Jones", P.Record("EmployeeName"))
         Assert.Equal("Bob Jones", Field("EmployeeName").Text)
+        ' Options leave the list with changes; a click on another event then refreshes it once.
+        Press(Item(P.Main.NavBar1, "TrainingTrainingEventStackButton"))
+        Press(P.Main.TrainingEventView1.btnRefresh)
+        P.Click("mnuOptions", Sub(f) CType(f, frmOptions).btnOK.PerformClick())
+        Dim g = P.View.GetGridView()
+        For Each row In {1, 0}
+            Dim cell = g.GetCellDisplayRectangle(0, row, False)
+            Modal.Answer(Sub() GetType(DataGridView).GetMethod("OnMouseDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(g, {New MouseEventArgs(MouseButtons.Left, 1, cell.X + 5, cell.Y + 5, 0)}))
+            Assert.Equal(row, P.View.ViewBindingSource.Position)
+        Next
+        Assert.Equal(P.Record("TrainingEventName"), Field("TrainingEventName").Text)
     End Sub
 
     <Fact>
@@ -179,6 +191,11 @@ Public Class Main_Records
         Next
     End Sub
 
+    ''' <summary>Sends c the window message msg (wParam w, at point 5,5) as Mono's window system does.</summary>
+    Private Shared Sub Send(c As Control, msg As Integer, w As Integer)
+        GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(c, {Message.Create(c.Handle, msg, New IntPtr(w), New IntPtr(&H50005))})
+    End Sub
+
     <Fact>
     Public Sub M22_AddTrainingEvent_OkNeedsTrainingAndName000114()
         Rows()
@@ -212,8 +229,11 @@ Public Class Main_Records
         Edit("EmployeeName", Sub(c) c.Text = "Ann Smyth")
         Edit("InActive", Sub(c) CType(c, CheckBox).Checked = True)
         Edit("Shift", Sub(c) CType(c, ComboBox).SelectedItem = "Night")
+        ' The notes box keeps the focus while Save Changes is pressed.
+        Field("EmployeeNotes").Focus()
+        Field("EmployeeNotes").Text = "Forklift"
         Assert.Empty(Press(Item(P.View.GetDetailsInfoPanel1(), "SaveToolStripButton")))
-        Assert.Equal("Ann Smyth|-1|Night", Q("SELECT EmployeeName || '|' || InActive || '|' || Shift FROM tblEmployee WHERE EmployeeID = 1"))
+        Assert.Equal("Ann Smyth|-1|Night|Forklift", Q("SELECT EmployeeName || '|' || InActive || '|' || Shift || '|' || EmployeeNotes FROM tblEmployee WHERE EmployeeID = 1"))
         Assert.Equal("Ann Smyth", Column(P.View, "EmployeeName")(0))
 
         P.Click("mnuViewTraining")
@@ -251,8 +271,16 @@ Public Class Main_Records
         Rows()
         P.Start()
         Assert.Contains(Text("000480"), Edit("EmployeeName", Sub(c) c.Text = "", DialogResult.OK).Single())
+        ' Mono validates the refused box again when the main window is activated, and twice on a click into another box.
+        Dim email = Field("EmployeeEmail")
+        Dim again = Modal.Answer(Sub()
+                                     Send(P.Main, &H6, 1)
+                                     Send(email, &H201, 1)
+                                     Send(email, &H202, 0)
+                                 End Sub)
         Assert.Contains(String.Format(Text("000479"), "Bob Jones"), Edit("EmployeeName", Sub(c) c.Text = "Bob Jones", DialogResult.OK).Single())
-        Edit("EmployeeName", Sub(c) c.Text = "Ann Smith")
+        Assert.Empty(Edit("EmployeeName", Sub(c) c.Text = "Ann Smith"))
+        Assert.Empty(again)
         Assert.Contains(Text("000477"), Edit("EmployeeEmail", Sub(c) c.Text = "ann at home", DialogResult.OK).Single())
         Edit("EmployeeEmail", Sub(c) c.Text = "ann@example.org")
         Assert.Equal("Ann Smith|ann@example.org", Q("SELECT EmployeeName || '|' || EmployeeEmail FROM tblEmployee WHERE EmployeeID = 1"))

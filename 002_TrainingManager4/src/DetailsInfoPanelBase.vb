@@ -192,6 +192,22 @@ Protected Overridable Sub ParentBindingSource_PositionChanged(ByVal sender As Ob
         End If
     End Sub
 
+    ' Mono runs a refused box's Validating again within the same click and each time the main
+    ' window is activated, so its message is shown once, until the box's text changes.
+    Private refusedBox As Control
+
+    Protected Sub ShowFieldMessage(box As Control, message As String)
+        If box Is refusedBox Then Exit Sub
+        MsgBox(message, MsgBoxStyle.Information)
+        refusedBox = box
+        RemoveHandler box.TextChanged, AddressOf ClearRefusedBox
+        AddHandler box.TextChanged, AddressOf ClearRefusedBox
+    End Sub
+
+    Private Sub ClearRefusedBox(sender As Object, e As EventArgs)
+        refusedBox = Nothing
+    End Sub
+
     Private Function GetTitleTextControl() As Control
         For Each ctl As Control In GetLayoutPanel.Controls
             ' A control with exactly two bindings is matched on its second binding first, then on
@@ -207,6 +223,8 @@ Protected Overridable Sub ParentBindingSource_PositionChanged(ByVal sender As Ob
     End Function
 
     Protected Function SaveChanges() As Boolean
+        ' Validate does nothing on Mono, so the Save buttons first run ValidateChildren, which writes
+        ' the focused box's value; it is not run here, where a row change shows the old row's values.
         If Me.Validate() Then
             Dim result As Boolean = Persist()
             ' Runs even when the update failed so bound controls reread the row. Only the current

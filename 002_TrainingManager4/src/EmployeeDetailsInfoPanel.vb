@@ -14,7 +14,7 @@ Public Class EmployeeDetailsInfoPanel
 
     Private Sub SaveToolButton_Click(sender As System.Object, e As System.EventArgs) Handles SaveToolStripButton.Click
 
-        If SaveChanges() AndAlso (Not Me.Parent Is Nothing And Not Me.Parent.Parent Is Nothing) Then
+        If Me.ValidateChildren() AndAlso SaveChanges() AndAlso (Not Me.Parent Is Nothing And Not Me.Parent.Parent Is Nothing) Then
 
             ' The grandparent must be an EmployeeView, or the cast throws.
             CType(Me.Parent.Parent, EmployeeView).RefreshData()
@@ -82,7 +82,7 @@ Public Class EmployeeDetailsInfoPanel
             ' An empty name is rejected before the database is queried, and cancelling keeps focus
             ' in the box.
             If String.IsNullOrEmpty(DirectCast(sender, TextBox).Text) Then
-                MsgBox(Language.GetSingleTonInstance.GetDisplayText("000480"), MsgBoxStyle.Information)
+                ShowFieldMessage(sender, Language.GetSingleTonInstance.GetDisplayText("000480"))
                 e.Cancel = True
                 Return False
             End If
@@ -108,7 +108,7 @@ Public Class EmployeeDetailsInfoPanel
             ' Any returned name means another employee already has it, so focus is held in the box
             ' until it is changed.
             If Not String.IsNullOrEmpty(changedName) Then
-                MsgBox(String.Format(Language.GetSingleTonInstance.GetDisplayText("000479"), DirectCast(sender, TextBox).Text), MsgBoxStyle.Information)
+                ShowFieldMessage(sender, String.Format(Language.GetSingleTonInstance.GetDisplayText("000479"), DirectCast(sender, TextBox).Text))
                 e.Cancel = True
                 Return False
             End If
@@ -124,7 +124,7 @@ Public Class EmployeeDetailsInfoPanel
             ' An empty address is accepted; only a filled-in address is checked.
             If Not String.IsNullOrEmpty(DirectCast(sender, TextBox).Text) Then
                 If Not MyGlobals.EmailAddressCheck(DirectCast(sender, TextBox).Text) Then
-                    MsgBox(Language.GetSingleTonInstance.GetDisplayText("000477"), MsgBoxStyle.Information)
+                    ShowFieldMessage(sender, Language.GetSingleTonInstance.GetDisplayText("000477"))
                     e.Cancel = True
                     Return False
                 End If

@@ -3,7 +3,7 @@ Public Class RoleDetailsInfoPanel
 
     Private Sub SaveToolButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveToolStripButton.Click
         ' The grandparent must be a RoleView; DirectCast throws on any other container.
-        If (SaveChanges() AndAlso Me.Parent Is Nothing = False And Not Me.Parent.Parent Is Nothing) Then
+        If (Me.ValidateChildren() AndAlso SaveChanges() AndAlso Me.Parent Is Nothing = False And Not Me.Parent.Parent Is Nothing) Then
             'Save changes succeeded - refresh
             DirectCast(Me.Parent.Parent, RoleView).RefreshData()
         End If
@@ -59,7 +59,7 @@ Public Class RoleDetailsInfoPanel
         ' if invalid - warn user - stay put
         If Not IsNothing(Me.ParentBindingSource.Current) Then
             If String.IsNullOrEmpty(DirectCast(sender, TextBox).Text) Then
-                MsgBox(Language.GetSingleTonInstance().GetDisplayText("000549"), MsgBoxStyle.Information)
+                ShowFieldMessage(sender, Language.GetSingleTonInstance().GetDisplayText("000549"))
                 ' Cancelling keeps focus in the empty field until a name is entered.
                 e.Cancel = True
                 Return False

@@ -3,7 +3,7 @@ Public Class TrainingDetailsInfoPanel
     Private Sub SaveToolButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveToolStripButton.Click
         ' The owning view refreshes only after a successful save; the grandparent must be a
         ' TrainingView or DirectCast throws.
-        If SaveChanges() Then
+        If Me.ValidateChildren() AndAlso SaveChanges() Then
             ' Changes were saved
             If Not Me.Parent Is Nothing AndAlso Not Me.Parent.Parent Is Nothing Then
                 ' Refresh owning TrainingView's data
@@ -57,7 +57,7 @@ Public Class TrainingDetailsInfoPanel
         If Not IsNothing(Me.ParentBindingSource.Current) Then
             ' Only check if something was selected in the list
             If String.IsNullOrEmpty(DirectCast(sender, System.Windows.Forms.TextBox).Text) Then
-                MsgBox(Language.GetSingleTonInstance().GetDisplayText("000547"), MsgBoxStyle.Information)
+                ShowFieldMessage(sender, Language.GetSingleTonInstance().GetDisplayText("000547"))
                 e.Cancel = True
                 Return False
             End If

@@ -5,7 +5,7 @@ Partial Public Class TrainingEventDetailsInfoPanel
     Private Sub SaveToolButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveToolStripButton.Click
         ' The enclosing view is refreshed only after SaveChanges reports success. The grandparent
         ' is cast to TrainingEventView.
-        If SaveChanges() AndAlso ((Not Me.Parent Is Nothing) _
+        If Me.ValidateChildren() AndAlso SaveChanges() AndAlso ((Not Me.Parent Is Nothing) _
         And (Not Me.Parent.Parent Is Nothing)) Then
             CType(Me.Parent.Parent, TrainingEventView).RefreshData()
         End If
@@ -218,8 +218,7 @@ Partial Public Class TrainingEventDetailsInfoPanel
             If String.IsNullOrEmpty(txt.Text) = True Then
 
                 'The Training Event is blank.  Tell the User to enter a name.
-                MsgBox(Training_Manager_4.Language.GetSingleTonInstance.GetDisplayText("000550"), _
-                   MsgBoxStyle.Information)
+                ShowFieldMessage(sender, Training_Manager_4.Language.GetSingleTonInstance.GetDisplayText("000550"))
 
                 'Cancel the Update
                 e.Cancel = True
