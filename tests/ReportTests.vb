@@ -330,7 +330,7 @@ Public Class ReportTests
         Dim activate As Action(Of Form) = Sub(f)
                                               Dim a = CType(f, frmActivate)
                                               seen.Add(a.btnActivate.Text)
-                                              If a.txtProductKey.Text = "" Then a.txtProductKey.Text = "ABCDE-12345"
+                                              a.txtProductKey.Text = "ABCDE-12345"
                                               a.txtEmail.Text = "ann@example.org"
                                               a.btnActivate.PerformClick()
                                               seen.Add(a.lblMessage.Text)
