@@ -91,6 +91,19 @@ Public Class Main_RecordEvents
     End Sub
 
     <Fact>
+    Public Sub M43_AttachmentsListedAgainAfterAFilterWithNoEvents()
+        Rows()
+        D.ExecuteNonQuery("INSERT INTO tblAttachments(ViewID,ParentRecordID,FileName,RelativePath) VALUES (3,1,'plan.txt','plan.txt')")
+        P.Start()
+        P.Click("mnuViewTrainingEvent")
+        Dim v = P.Main.TrainingEventView1, options = P.Main.NavBar1.ViewOptionsTrainingEvent1
+        Press(v.navBtnAttachments)
+        Modal.Answer(Sub() options.optionUpcoming.Checked = True)
+        Modal.Answer(Sub() options.optionAll.Checked = True)
+        Assert.Equal({"plan.txt"}, Column(v.AttachmentsInfoPanel1, "FileName"))
+    End Sub
+
+    <Fact>
     Public Sub M42_M43_M44_AddOpenDeleteAttachment()
         Dim dir = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "att_" & Guid.NewGuid().ToString("N"))).FullName
         Try

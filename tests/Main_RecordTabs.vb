@@ -22,7 +22,7 @@ Public Class Main_RecordTabs
     <Fact>
     Public Sub M26_M27_AddTrainingFromCatalogue_QuickAdd_000244()
         Rows()
-        D.ExecuteNonQuery("INSERT INTO tblTraining(TrainingName,ExpiresInDays) VALUES ('Crane',30)")
+        D.ExecuteNonQuery("INSERT INTO tblTraining(TrainingName,ExpiresInDays) VALUES ('Crane',30); UPDATE tblTraining SET ExpiresInDays = 7 WHERE TrainingID = 2")
         P.Start()
         SelectRow(1)
         Dim v = P.Main.EmployeeView1
@@ -34,15 +34,22 @@ Public Class Main_RecordTabs
                                                        Dim c = d.AddEmployeeTrainingControl1
                                                        names.AddRange(c.CheckedListBoxTraining.Items.Cast(Of Object).Select(Function(i) c.CheckedListBoxTraining.GetItemText(i)))
                                                        c.CheckedListBoxTraining.SetItemChecked(0, True)
+                                                       c.DbDateTimePickerDateQualified.Focus()
                                                        c.DbDateTimePickerDateQualified.Value = #1/1/2025#
-                                                       c.cbApplyDateToAll.Checked = True
+                                                       c.CheckedListBoxTraining.Focus()
+                                                       c.CheckedListBoxTraining.SelectedIndex = 1
+                                                       c.CheckedListBoxTraining.SetItemChecked(1, True)
+                                                       c.DbDateTimePickerDateQualified.Focus()
+                                                       c.DbDateTimePickerDateQualified.Value = #2/1/2025#
+                                                       d.btnOK.Focus()
                                                        d.btnOK.PerformClick()
                                                    End Sub))
         Assert.True(okInside)
         Assert.Equal({"Crane", "Forklift"}, names)
-        Assert.Equal({"Crane", "First Aid"}, Column(v.EmployeeTrainingInfoPanel1, "TrainingName").OrderBy(Function(x) x))
-        Assert.Equal("2,3,2025-01-01,2025-01-31", Table("SELECT EmployeeID,TrainingID,DateQualified,ExpirationDate FROM tblEmployeeTraining WHERE TrainingID = 3"))
-        Assert.Equal("2,3,Crane", Table("SELECT EmployeeID,TrainingID,TrainingName FROM tblEmployeeTrainingHistory"))
+        Assert.Equal({"Crane", "First Aid", "Forklift"}, Column(v.EmployeeTrainingInfoPanel1, "TrainingName").OrderBy(Function(x) x))
+        ' The computed expiry dates, shown and never clicked into, are saved.
+        Assert.Equal("2,2,2025-02-01,2025-02-08;2,3,2025-01-01,2025-01-31", Table("SELECT EmployeeID,TrainingID,DateQualified,ExpirationDate FROM tblEmployeeTraining WHERE EmployeeID = 2 AND TrainingID > 1 ORDER BY TrainingID"))
+        Assert.Equal("2,2,Forklift,2025-02-08;2,3,Crane,2025-01-31", Table("SELECT EmployeeID,TrainingID,TrainingName,ExpirationDate FROM tblEmployeeTrainingHistory ORDER BY TrainingID"))
 
         Dim seen = Press(v.EmployeeTrainingInfoPanel1.btnAdd, Work(Of frmAddEmployeeTraining)(Sub(d)
                                                                   d.btnQuickAdd.PerformClick()
@@ -56,7 +63,7 @@ Public Class Main_RecordTabs
         Assert.Contains(Text("000244"), seen(1))
         Assert.Equal("Hoist,10", Table("SELECT TrainingName,ExpiresInDays FROM tblTraining WHERE TrainingID = 4"))
         Assert.Equal("2,4,2025-02-01,2025-02-11", Table("SELECT EmployeeID,TrainingID,DateQualified,ExpirationDate FROM tblEmployeeTraining WHERE TrainingID = 4"))
-        Assert.Equal({"Crane", "First Aid", "Hoist"}, Column(v.EmployeeTrainingInfoPanel1, "TrainingName").OrderBy(Function(x) x))
+        Assert.Equal({"Crane", "First Aid", "Forklift", "Hoist"}, Column(v.EmployeeTrainingInfoPanel1, "TrainingName").OrderBy(Function(x) x))
     End Sub
 
     ''' <summary>Row of the tab's list whose column name shows text.</summary>

@@ -249,6 +249,22 @@ Public Class Main_Records
     End Sub
 
     <Fact>
+    Public Sub M20_M23_EditSortedList_OnlyTheEditedRecordChanges()
+        D.ExecuteNonQuery("INSERT INTO tblTraining(TrainingName,TrainingNotes,ExpiresInDays) VALUES ('Fire Drill','f',1),('CPR','c',2),('Induction','i',3),('Crane Ticket','t',4)")
+        P.Start()
+        P.Click("mnuViewTraining")
+        Dim g = P.View.GetGridView()
+        Modal.Answer(Sub() g.Sort(g.Columns("TrainingName"), ComponentModel.ListSortDirection.Ascending))
+        SelectRow(2)
+        Assert.Empty(TypeAndSave("TrainingName", "Alarm Drill"))
+        Assert.Equal({"Alarm Drill", "Alarm Drill"}, {P.Record("TrainingName"), Field("TrainingName").Text})
+        SelectRow(1)
+        Assert.Empty(TypeAndSave("TrainingName", "Zeta CPR"))
+        Assert.Equal("Zeta CPR", Field("TrainingName").Text)
+        Assert.Equal("Alarm Drill f 1,Zeta CPR c 2,Induction i 3,Crane Ticket t 4", Q("SELECT GROUP_CONCAT(TrainingName || ' ' || TrainingNotes || ' ' || ExpiresInDays) FROM tblTraining"))
+    End Sub
+
+    <Fact>
     Public Sub M24_DeleteAsks000239_NoKeeps_YesDeletesWithItsLinks()
         Rows()
         P.Start()
@@ -267,10 +283,14 @@ Public Class Main_Records
     End Sub
 
     <Fact>
-    Public Sub M19_M23_Checks_000480_000479_000477_000547_000549()
+    Public Sub M19_M23_Checks_000480_000479_000477_000547_000549_000550()
         Rows()
         P.Start()
-        Assert.Contains(Text("000480"), Edit("EmployeeName", Sub(c) c.Text = "", DialogResult.OK).Single())
+        ' Edit › Save Changes while the message is open shows no second one.
+        Assert.Contains(Text("000480"), Edit("EmployeeName", Sub(c) c.Text = "", Sub(f As Form)
+                                                                                    P.Item("mnuSaveChanges").PerformClick()
+                                                                                    f.Close()
+                                                                                End Sub).Single())
         ' Mono validates the refused box again when the main window is activated, and twice on a click into another box.
         Dim email = Field("EmployeeEmail")
         Dim again = Modal.Answer(Sub()
@@ -290,6 +310,13 @@ Public Class Main_Records
         P.Click("mnuViewRoles")
         Assert.Contains(Text("000549"), Edit("RoleName", Sub(c) c.Text = "", DialogResult.OK).Single())
         Edit("RoleName", Sub(c) c.Text = "Driver")
+        P.Click("mnuViewTrainingEvent")
+        Field("TrainingEventName").Focus()
+        Field("TrainingEventName").Text = ""
+        Assert.Contains(Text("000550"), Press(Item(P.View.GetDetailsInfoPanel1(), "SaveToolStripButton"), DialogResult.OK).Single())
+        Assert.Equal("Refresher", Q("SELECT TrainingEventName FROM tblTrainingEvent"))
+        Assert.Empty(TypeAndSave("TrainingEventName", "Refresher B"))
+        Assert.Equal("Refresher B", Q("SELECT TrainingEventName FROM tblTrainingEvent"))
     End Sub
 
     <Fact>

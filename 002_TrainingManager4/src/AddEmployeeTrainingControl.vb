@@ -88,7 +88,7 @@ Public Class AddEmployeeTrainingControl
 
                 lblSelectedTraining.DataBindings.Add(New Binding("Text", bsTraining, "TrainingName"))
                 DbDateTimePickerDateQualified.DataBindings.Add(New Binding("Value", bsTraining, "DateQualified"))
-                DbDateTimePickerExpirationDate.DataBindings.Add(New Binding("Value", bsTraining, "ExpirationDate"))
+                DbDateTimePickerExpirationDate.DataBindings.Add(New Binding("Value", bsTraining, "ExpirationDate", False, DataSourceUpdateMode.OnPropertyChanged))
                 txtComments.DataBindings.Add(New Binding("Text", bsTraining, "EmployeeTrainingNotes"))
                 If CheckedListBoxTraining.Items.Count > 0 Then
                     ' Selecting the first item raises SelectedIndexChanged, which positions
@@ -115,7 +115,7 @@ Public Class AddEmployeeTrainingControl
         DbDateTimePickerDateQualified.DataBindings.Clear()
         DbDateTimePickerExpirationDate.DataBindings.Clear()
         DbDateTimePickerDateQualified.DataBindings.Add(New Binding("Value", bsTraining, "DateQualified"))
-        DbDateTimePickerExpirationDate.DataBindings.Add(New Binding("Value", bsTraining, "ExpirationDate"))
+        DbDateTimePickerExpirationDate.DataBindings.Add(New Binding("Value", bsTraining, "ExpirationDate", False, DataSourceUpdateMode.OnPropertyChanged))
     End Sub
 
     Private Sub CheckedListBoxTraining_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckedListBoxTraining.SelectedIndexChanged

@@ -592,6 +592,8 @@ Public Class Customization
                         AddHandler .Leave, AddressOf ViewBase.TextBox_TextLeave
                     End If
 
+                    If fi.ColumnName.Equals("TrainingEventName") Then .Name = "txt" & fi.ColumnName
+
                     If fi.ColumnName.Equals("RoleName") Then
                         .Name = "txt" & fi.ColumnName
                         .DataBindings.Add(New System.Windows.Forms.Binding("Tag", bs, "RoleID", False, System.Windows.Forms.DataSourceUpdateMode.Never))

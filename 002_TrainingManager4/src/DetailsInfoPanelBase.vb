@@ -192,16 +192,17 @@ Protected Overridable Sub ParentBindingSource_PositionChanged(ByVal sender As Ob
         End If
     End Sub
 
-    ' Mono runs a refused box's Validating again within the same click and each time the main
-    ' window is activated, so its message is shown once, until the box's text changes.
+    ' Mono runs a refused box's Validating again within the same click, while its message is open
+    ' and each time the main window is activated, so its message is shown once, until the box's
+    ' text changes.
     Private refusedBox As Control
 
     Protected Sub ShowFieldMessage(box As Control, message As String)
         If box Is refusedBox Then Exit Sub
-        MsgBox(message, MsgBoxStyle.Information)
         refusedBox = box
         RemoveHandler box.TextChanged, AddressOf ClearRefusedBox
         AddHandler box.TextChanged, AddressOf ClearRefusedBox
+        MsgBox(message, MsgBoxStyle.Information)
     End Sub
 
     Private Sub ClearRefusedBox(sender As Object, e As EventArgs)

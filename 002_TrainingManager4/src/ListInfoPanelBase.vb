@@ -7,6 +7,7 @@ Public Class ListInfoPanelBase
     Inherits Training_Manager_4.InfoPanelBase
 
     Private _bindingSource As BindingSource
+    Private _dataMember As String
 
     Protected Friend Overrides Sub RefreshContents()
         SetTitleText(ParentDisplayName)
@@ -22,6 +23,8 @@ Public Class ListInfoPanelBase
         Try
             If HaveCurrentRecord Then
                 bs.DataSource = GetDataSource()
+                ' An empty list (no current record) cleared the designer's DataMember.
+                bs.DataMember = _dataMember
             Else
                 bs.DataSource = Nothing
             End If
@@ -81,6 +84,7 @@ Public Class ListInfoPanelBase
     Private Function GetBindingSource() As BindingSource
         If IsNothing(_bindingSource) AndAlso Not IsNothing(GetGridView()) Then
             _bindingSource = TryCast(GetGridView().DataSource, BindingSource)
+            If Not IsNothing(_bindingSource) Then _dataMember = _bindingSource.DataMember
         End If
         Return _bindingSource
     End Function

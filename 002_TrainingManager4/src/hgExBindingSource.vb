@@ -58,6 +58,15 @@ Public Class hgExBindingSource
         End Set
     End Property
 
+    ''' <summary>
+    ''' The current item stays current when a sort moves it, as the callers expect (Mono keeps the
+    ''' old index, so the item that slid into it became current).
+    ''' </summary>
+    Protected Overrides Sub OnListChanged(ByVal e As System.ComponentModel.ListChangedEventArgs)
+        MyBase.OnListChanged(e)
+        If e.ListChangedType = System.ComponentModel.ListChangedType.ItemMoved AndAlso MyBase.Position = e.OldIndex Then MyBase.Position = e.NewIndex
+    End Sub
+
     Private _isCurrentDirtyFlag As Boolean = False
     Public Property IsCurrentDirty() As Boolean
         Get
