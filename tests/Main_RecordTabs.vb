@@ -36,20 +36,23 @@ Public Class Main_RecordTabs
                                                        c.CheckedListBoxTraining.SetItemChecked(0, True)
                                                        c.DbDateTimePickerDateQualified.Focus()
                                                        c.DbDateTimePickerDateQualified.Value = #1/1/2025#
+                                                       c.DbDateTimePickerExpirationDate.Focus()
+                                                       c.DbDateTimePickerExpirationDate.Value = #3/3/2025#
                                                        c.CheckedListBoxTraining.Focus()
                                                        c.CheckedListBoxTraining.SelectedIndex = 1
                                                        c.CheckedListBoxTraining.SetItemChecked(1, True)
                                                        c.DbDateTimePickerDateQualified.Focus()
                                                        c.DbDateTimePickerDateQualified.Value = #2/1/2025#
-                                                       d.btnOK.Focus()
+                                                       c.CheckedListBoxTraining.Focus()
+                                                       c.CheckedListBoxTraining.SelectedIndex = 0
                                                        d.btnOK.PerformClick()
                                                    End Sub))
         Assert.True(okInside)
         Assert.Equal({"Crane", "Forklift"}, names)
         Assert.Equal({"Crane", "First Aid", "Forklift"}, Column(v.EmployeeTrainingInfoPanel1, "TrainingName").OrderBy(Function(x) x))
-        ' The computed expiry dates, shown and never clicked into, are saved.
-        Assert.Equal("2,2,2025-02-01,2025-02-08;2,3,2025-01-01,2025-01-31", Table("SELECT EmployeeID,TrainingID,DateQualified,ExpirationDate FROM tblEmployeeTraining WHERE EmployeeID = 2 AND TrainingID > 1 ORDER BY TrainingID"))
-        Assert.Equal("2,2,Forklift,2025-02-08;2,3,Crane,2025-01-31", Table("SELECT EmployeeID,TrainingID,TrainingName,ExpirationDate FROM tblEmployeeTrainingHistory ORDER BY TrainingID"))
+        ' The computed expiry date, shown and never clicked into, is saved; one the user gave stays.
+        Assert.Equal("2,2,2025-02-01,2025-02-08;2,3,2025-01-01,2025-03-03", Table("SELECT EmployeeID,TrainingID,DateQualified,ExpirationDate FROM tblEmployeeTraining WHERE EmployeeID = 2 AND TrainingID > 1 ORDER BY TrainingID"))
+        Assert.Equal("2,2,Forklift,2025-02-08;2,3,Crane,2025-03-03", Table("SELECT EmployeeID,TrainingID,TrainingName,ExpirationDate FROM tblEmployeeTrainingHistory ORDER BY TrainingID"))
 
         Dim seen = Press(v.EmployeeTrainingInfoPanel1.btnAdd, Work(Of frmAddEmployeeTraining)(Sub(d)
                                                                   d.btnQuickAdd.PerformClick()

@@ -2,8 +2,12 @@ Public Class AddEmployeeTrainingControl
 
     Private Sub DbDateTimePickerDateQualified_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DbDateTimePickerDateQualified.ValueChanged
 
-        ' Clearing the qualified date also clears the expiry date.
-        If Convert.IsDBNull(DbDateTimePickerDateQualified.Value) Then
+        If Object.Equals(DbDateTimePickerDateQualified.Value, TryCast(bsTraining.Current, DataRowView)?("DateQualified")) Then
+            ' The course's own date, shown as the course is selected: its saved expiry stays. The
+            ' expiry box writes each change to the course (Mono's currency manager takes no box's
+            ' value when the edit ends), so only a date the user gives sets it.
+        ElseIf Convert.IsDBNull(DbDateTimePickerDateQualified.Value) Then
+            ' Clearing the qualified date also clears the expiry date.
             DbDateTimePickerExpirationDate.Value = Convert.DBNull
         Else
             Dim expirationDays As Integer = GetTrainingExpirationDays()
