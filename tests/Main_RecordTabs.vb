@@ -145,6 +145,7 @@ Public Class Main_RecordTabs
     <Fact>
     Public Sub M33_M34_EmployeesOfTraining_Add_Remove000258_000248()
         Rows()
+        D.ExecuteNonQuery("INSERT INTO tblEmployee(EmployeeName) VALUES ('Cy Moss'),('Dee Park'); UPDATE tblTraining SET ExpiresInDays = 30 WHERE TrainingID = 2")
         P.Start()
         P.Click("mnuViewTraining")
         SelectRow(1)
@@ -155,20 +156,37 @@ Public Class Main_RecordTabs
         Press(tab.btnAddEmployee, Work(Of frmAddTrainingEmployees)(Sub(d)
                                       offered.AddRange(d.CheckedListBoxEmployees.Items.Cast(Of String))
                                       d.CheckedListBoxEmployees.SetItemChecked(0, True)
+                                      d.DbDateTimePickerDateQualified.Focus()
                                       d.DbDateTimePickerDateQualified.Value = #4/1/2025#
+                                      d.DbDateTimePickerExpirationDate.Focus()
+                                      d.DbDateTimePickerExpirationDate.Value = #6/6/2025#
+                                      d.CheckedListBoxEmployees.Focus()
+                                      d.CheckedListBoxEmployees.SelectedIndex = 1
+                                      d.CheckedListBoxEmployees.SetItemChecked(1, True)
+                                      d.DbDateTimePickerDateQualified.Focus()
+                                      d.DbDateTimePickerDateQualified.Value = #4/2/2025#
+                                      d.CheckedListBoxEmployees.Focus()
+                                      d.CheckedListBoxEmployees.SelectedIndex = 0
+                                      d.btnOK.PerformClick()
+                                  End Sub))
+        Press(tab.btnAddEmployee, Work(Of frmAddTrainingEmployees)(Sub(d)
+                                      d.CheckedListBoxEmployees.SetItemChecked(0, True)
+                                      d.DbDateTimePickerDateQualified.Value = #4/3/2025#
                                       d.cbApplyDateToAll.Checked = True
                                       d.btnOK.PerformClick()
                                   End Sub))
-        Assert.Equal({"Bob Jones"}, offered)
-        Assert.Equal("2,2,2025-04-01,", Table("SELECT EmployeeID,TrainingID,DateQualified,ExpirationDate FROM tblEmployeeTraining WHERE TrainingID = 2 AND EmployeeID = 2"))
-        Assert.Equal({"Ann Smith", "Bob Jones"}, Column(tab, "EmployeeName").OrderBy(Function(x) x))
+        Assert.Equal({"Bob Jones", "Cy Moss", "Dee Park"}, offered)
+        ' The date shown is the date saved: one the user gave, or one computed and never clicked into.
+        Assert.Equal("2,2025-04-01,2025-06-06;3,2025-04-02,2025-05-02;4,2025-04-03,2025-05-03", Table("SELECT EmployeeID,DateQualified,ExpirationDate FROM tblEmployeeTraining WHERE TrainingID = 2 AND EmployeeID > 1 ORDER BY EmployeeID"))
+        Assert.Equal("2,2025-06-06;3,2025-05-02;4,2025-05-03", Table("SELECT EmployeeID,ExpirationDate FROM tblEmployeeTrainingHistory ORDER BY EmployeeID"))
+        Assert.Equal({"Ann Smith", "Bob Jones", "Cy Moss", "Dee Park"}, Column(tab, "EmployeeName").OrderBy(Function(x) x))
 
         Pick(tab, RowOf(tab, "EmployeeName", "Ann Smith"))
         Assert.Contains(String.Format(Text("000258"), vbLf), Press(tab.btnRemoveEmployee, DialogResult.OK).Single().Replace(vbCr, ""))
         Pick(tab, RowOf(tab, "EmployeeName", "Bob Jones"))
         Assert.Contains(String.Format(Text("000248"), "Bob Jones", "Forklift"), Press(tab.btnRemoveEmployee, DialogResult.Yes).Single())
-        Assert.Equal("1", Table("SELECT EmployeeID FROM tblEmployeeTraining WHERE TrainingID = 2"))
-        Assert.Equal({"Ann Smith"}, Column(tab, "EmployeeName"))
+        Assert.Equal("1;3;4", Table("SELECT EmployeeID FROM tblEmployeeTraining WHERE TrainingID = 2 ORDER BY EmployeeID"))
+        Assert.Equal({"Ann Smith", "Cy Moss", "Dee Park"}, Column(tab, "EmployeeName").OrderBy(Function(x) x))
     End Sub
 
     <Fact>

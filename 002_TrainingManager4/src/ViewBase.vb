@@ -308,8 +308,12 @@ Partial Public Class ViewBase
                 ' The row is marked deleted and then written back through the view's data object.
                 ' Any error is only shown to the user.
                 If Not IsNothing(dr) AndAlso dr.RowState <> DataRowState.Detached Then
+                    Dim position As Integer = _parentBindingSource.Position
                     dr.Delete()
                     GetViewDataBase.Update(dr.Table)
+                    ' The row that takes the deleted one's place is current, or the new last row
+                    ' (Mono's grid moves the position one further).
+                    _parentBindingSource.Position = position
                 End If
             Catch ex As System.Exception
                 MsgBox(ex.Message)

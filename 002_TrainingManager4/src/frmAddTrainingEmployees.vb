@@ -41,7 +41,7 @@ Public Class frmAddTrainingEmployees
         DbDateTimePickerDateQualified.DataBindings.Add(New System.Windows.Forms.Binding _
             ("Value", Me.bsEmployeeTraining, "DateQualified"))
         DbDateTimePickerExpirationDate.DataBindings.Add(New System.Windows.Forms.Binding _
-            ("Value", Me.bsEmployeeTraining, "ExpirationDate"))
+            ("Value", Me.bsEmployeeTraining, "ExpirationDate", False, DataSourceUpdateMode.OnPropertyChanged))
 
         If (CheckedListBoxEmployees.Items.Count > 0) Then
             ' This raises SelectedIndexChanged, which moves the binding source to row 0 and
@@ -153,7 +153,11 @@ Public Class frmAddTrainingEmployees
 
     Private Sub DbDateTimePickerDateQualified_ValueChanged(ByVal sender As Object, _
                         ByVal e As System.EventArgs) Handles DbDateTimePickerDateQualified.ValueChanged
-        If Convert.IsDBNull(DbDateTimePickerDateQualified.Value) Then
+        If Object.Equals(DbDateTimePickerDateQualified.Value, TryCast(bsEmployeeTraining.Current, DataRowView)?("DateQualified")) Then
+            ' The employee's own date, shown as the employee is selected: the saved expiry stays.
+            ' The expiry box writes each change to the employee's row (Mono's currency manager
+            ' takes no box's value when the edit ends), so only a date the user gives sets it.
+        ElseIf Convert.IsDBNull(DbDateTimePickerDateQualified.Value) Then
             ' Clearing the expiration also raises its ValueChanged, so CheckDateQualified runs
             ' again.
             DbDateTimePickerExpirationDate.Value = DBNull.Value

@@ -60,11 +60,15 @@ Public Class hgExBindingSource
 
     ''' <summary>
     ''' The current item stays current when a sort moves it, as the callers expect (Mono keeps the
-    ''' old index, so the item that slid into it became current).
+    ''' old index, so the item that slid into it became current). A new row that a sort moves as
+    ''' its edit ends is then also reported added where it already stands; it stays current too
+    ''' (Mono moves the position past it).
     ''' </summary>
     Protected Overrides Sub OnListChanged(ByVal e As System.ComponentModel.ListChangedEventArgs)
+        Dim current As Object = If(e.ListChangedType = System.ComponentModel.ListChangedType.ItemAdded, Me.Current, Nothing)
         MyBase.OnListChanged(e)
         If e.ListChangedType = System.ComponentModel.ListChangedType.ItemMoved AndAlso MyBase.Position = e.OldIndex Then MyBase.Position = e.NewIndex
+        If current IsNot Nothing AndAlso current Is Me.List(e.NewIndex) Then MyBase.Position = e.NewIndex
     End Sub
 
     Private _isCurrentDirtyFlag As Boolean = False
