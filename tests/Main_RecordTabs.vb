@@ -19,6 +19,26 @@ Public Class Main_RecordTabs
         Return String.Join(";", D.ExecuteDatatable(sql).Rows.Cast(Of DataRow).Select(Function(r) String.Join(",", r.ItemArray.Select(Function(x) If(TypeOf x Is Date, CDate(x).ToString("yyyy-MM-dd"), Convert.ToString(x))))))
     End Function
 
+    ''' <summary>
+    ''' Works an add-training dialog as a user does, each box focused in turn: ticks item 0 of list,
+    ''' gives it qualified date q0 and types expiry e0, ticks item 1 with qualified date q1, then
+    ''' selects item 0 again.
+    ''' </summary>
+    Private Shared Sub TickTwo(list As CheckedListBox, qualified As DBDateTimePicker, expires As DBDateTimePicker, q0 As Date, e0 As Date, q1 As Date)
+        list.SetItemChecked(0, True)
+        qualified.Focus()
+        qualified.Value = q0
+        expires.Focus()
+        expires.Value = e0
+        list.Focus()
+        list.SelectedIndex = 1
+        list.SetItemChecked(1, True)
+        qualified.Focus()
+        qualified.Value = q1
+        list.Focus()
+        list.SelectedIndex = 0
+    End Sub
+
     <Fact>
     Public Sub M26_M27_AddTrainingFromCatalogue_QuickAdd_000244()
         Rows()
@@ -33,18 +53,7 @@ Public Class Main_RecordTabs
                                                        d.btnSelect.PerformClick()
                                                        Dim c = d.AddEmployeeTrainingControl1
                                                        names.AddRange(c.CheckedListBoxTraining.Items.Cast(Of Object).Select(Function(i) c.CheckedListBoxTraining.GetItemText(i)))
-                                                       c.CheckedListBoxTraining.SetItemChecked(0, True)
-                                                       c.DbDateTimePickerDateQualified.Focus()
-                                                       c.DbDateTimePickerDateQualified.Value = #1/1/2025#
-                                                       c.DbDateTimePickerExpirationDate.Focus()
-                                                       c.DbDateTimePickerExpirationDate.Value = #3/3/2025#
-                                                       c.CheckedListBoxTraining.Focus()
-                                                       c.CheckedListBoxTraining.SelectedIndex = 1
-                                                       c.CheckedListBoxTraining.SetItemChecked(1, True)
-                                                       c.DbDateTimePickerDateQualified.Focus()
-                                                       c.DbDateTimePickerDateQualified.Value = #2/1/2025#
-                                                       c.CheckedListBoxTraining.Focus()
-                                                       c.CheckedListBoxTraining.SelectedIndex = 0
+                                                       TickTwo(c.CheckedListBoxTraining, c.DbDateTimePickerDateQualified, c.DbDateTimePickerExpirationDate, #1/1/2025#, #3/3/2025#, #2/1/2025#)
                                                        d.btnOK.PerformClick()
                                                    End Sub))
         Assert.True(okInside)
@@ -155,18 +164,7 @@ Public Class Main_RecordTabs
         Dim offered As New List(Of String)
         Press(tab.btnAddEmployee, Work(Of frmAddTrainingEmployees)(Sub(d)
                                       offered.AddRange(d.CheckedListBoxEmployees.Items.Cast(Of String))
-                                      d.CheckedListBoxEmployees.SetItemChecked(0, True)
-                                      d.DbDateTimePickerDateQualified.Focus()
-                                      d.DbDateTimePickerDateQualified.Value = #4/1/2025#
-                                      d.DbDateTimePickerExpirationDate.Focus()
-                                      d.DbDateTimePickerExpirationDate.Value = #6/6/2025#
-                                      d.CheckedListBoxEmployees.Focus()
-                                      d.CheckedListBoxEmployees.SelectedIndex = 1
-                                      d.CheckedListBoxEmployees.SetItemChecked(1, True)
-                                      d.DbDateTimePickerDateQualified.Focus()
-                                      d.DbDateTimePickerDateQualified.Value = #4/2/2025#
-                                      d.CheckedListBoxEmployees.Focus()
-                                      d.CheckedListBoxEmployees.SelectedIndex = 0
+                                      TickTwo(d.CheckedListBoxEmployees, d.DbDateTimePickerDateQualified, d.DbDateTimePickerExpirationDate, #4/1/2025#, #6/6/2025#, #4/2/2025#)
                                       d.btnOK.PerformClick()
                                   End Sub))
         Press(tab.btnAddEmployee, Work(Of frmAddTrainingEmployees)(Sub(d)
