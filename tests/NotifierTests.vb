@@ -102,6 +102,8 @@ Public Class NotifierTests
     <Fact>
     Public Sub N3_TimerCheckWritesMemo()
         Dim f = Start()
+        MainProgram.Sqlite(Db, "INSERT INTO tblTrainingEvent(TrainingID,TrainingEventName,TrainingEventDate,TrainingEventActualDate) VALUES " &
+            "(2,'Yard drill',julianday('now','localtime','start of day','+4 days'),julianday('now','localtime','start of day','+4 days'));")
         S.MemoText = ""
         f.tmrNotification.Interval = 50
         Dim limit = Now.AddSeconds(20)
@@ -109,12 +111,16 @@ Public Class NotifierTests
             Application.DoEvents()
             Threading.Thread.Sleep(10)
         End While
-        Assert.Equal(Memo(Expired, Expiring, Scheduled), S.MemoText)
+        Assert.Equal(Memo(Expired, Expiring, Scheduled.Append(vbTab & "Yard drill is scheduled for " & Today.AddDays(4).ToShortDateString() & ".").ToArray()), S.MemoText)
     End Sub
 
     <Fact>
-    Public Sub N4_CheckNowWritesMemoAndRefreshesOpenPopup()
+    Public Sub N4_CheckNowWritesMemoAndShowsPopup_RefreshesOpenOne()
         Dim f = Start()
+        f.CheckNowToolStripMenuItem.PerformClick()
+        Dim shown = Application.OpenForms.OfType(Of CustomToolTip).SingleOrDefault()
+        Assert.True(shown IsNot Nothing AndAlso shown.Visible)
+        shown.Close()
         Dim tip = CustomToolTip.NotificationToolTip("")
         tip.Show()
         S.MemoText = ""

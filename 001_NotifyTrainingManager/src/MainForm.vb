@@ -49,6 +49,7 @@ Public Class MainForm
                 Case "CheckNowToolStripMenuItem"
                     GetNotifications()
                     ctt = CustomToolTip.NotificationToolTip(My.Settings.MemoText)
+                    ctt.Show()
 
             End Select
         Catch ex As Exception
@@ -158,11 +159,12 @@ Public Class MainForm
         If Not IO.File.Exists(dbFilePath) Then
             ' A timer tick can arrive while the modal prompt below keeps the message loop running.
             ' This flag lets such a nested call return at once instead of stacking a second
-            ' prompt. It is cleared as soon as the prompt closes, so the file dialog that follows
-            ' is not covered by it.
+            ' prompt. It is cleared once the prompt and the file dialog that follows have closed,
+            ' so neither can be covered by a second prompt.
             If MsgBoxShown Then Exit Sub
 
             MsgBoxShown = True
+            Try
             Dim msresult As DialogResult
             ' True only when a saved path no longer exists, which shows 000036. With no saved path
             ' at all, 000021 is shown.
@@ -171,7 +173,6 @@ Public Class MainForm
             Else
                 msresult = MessageBox.Show(Language.GetSingleTonInstance().GetDisplayText("000021"), Language.GetSingleTonInstance().GetDisplayText("000006"), MessageBoxButtons.YesNo, MessageBoxIcon.Information)
             End If
-            MsgBoxShown = False
 
             If Not msresult = Windows.Forms.DialogResult.Yes Then
                 Exit Sub
@@ -198,6 +199,9 @@ Public Class MainForm
                 My.Settings.DBFilePath = opf.FileName
                 My.Settings.Save()
             End If
+            Finally
+                MsgBoxShown = False
+            End Try
         End If
         ' Text and icon switch to the refresh state. The Finally block restores them even when
         ' reading the database throws.
@@ -220,8 +224,7 @@ Public Class MainForm
                     Order By Group(0)("ExpireInXDays")
                     Select EmpId, ExpTrainingForEmp = Group.Count(Function(row) row("EmployeeID")), EmployeeName = Group(0)("EmployeeName"), ExpInXDays = Group(0)("ExpireinXDays"), TrainingName = Group(0)("TrainingName")
 
-            ' Events are grouped by TrainingEventID, but only the first group is written to the
-            ' memo below.
+            ' Events are grouped by TrainingEventID, and each group is written to the memo below.
             Dim scheduledTrainingEvents = From row As DataRow In infoData.Tables("TrainingEventsScheduledForYDays").AsEnumerable()
                     Group row By EmpId = row("TrainingEventID") Into Group
                     Select EmpId, ExpTrainingForEmp = Group.Count(Function(row) row("TrainingEventID")),
@@ -251,7 +254,9 @@ Public Class MainForm
             If scheduledTrainingEvents.Count > 0 Then
                 currentInfoMemo.AppendLine(Language.GetSingleTonInstance().GetDisplayText("000019"))
                 ' A DBNull event date prints nothing before the closing period.
-                currentInfoMemo.AppendLine(vbTab & scheduledTrainingEvents(0).TrainingEventName & " " & Language.GetSingleTonInstance().GetDisplayText("000020") & " " & If(DBNull.Value.Equals(scheduledTrainingEvents(0).TrainingEventActualDate), "", CDate(scheduledTrainingEvents(0).TrainingEventActualDate).ToShortDateString) & ".")
+                For Each ev In scheduledTrainingEvents
+                    currentInfoMemo.AppendLine(vbTab & ev.TrainingEventName & " " & Language.GetSingleTonInstance().GetDisplayText("000020") & " " & If(DBNull.Value.Equals(ev.TrainingEventActualDate), "", CDate(ev.TrainingEventActualDate).ToShortDateString) & ".")
+                Next
                 currentInfoMemo.AppendLine()
             End If
 
