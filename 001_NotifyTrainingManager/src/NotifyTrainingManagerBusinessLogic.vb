@@ -104,7 +104,7 @@ Public Class NotifyTrainingManagerBusinessLogic
             .AppendLine(vbTab & "t.TrainingID, ")
             .AppendLine(vbTab & "t.TrainingName, ")
             .AppendLine(vbTab & "t.TrainingNotes, ")
-            .AppendLine(vbTab & "te.TrainingEventActualDate - DATE() as ScheduledForYDays ")
+            .AppendLine(vbTab & "te.TrainingEventDate - DATE() as ScheduledForYDays ")
             .AppendLine("FROM tblEmployee e ")
             .AppendLine("INNER JOIN ((tblTraining t INNER JOIN tblTrainingEvent te ON t.TrainingID = te.TrainingID) ")
             .AppendLine("INNER JOIN tblEmployeeTraining et ON t.TrainingID = et.TrainingID) ON e.EmployeeID = et.EmployeeID")
@@ -131,8 +131,8 @@ Public Class NotifyTrainingManagerBusinessLogic
     End Function
 
     ''' <summary>
-    ''' The result is inverted. An absent tblColumns.ID field, or any error during the check,
-    ''' reports True.
+    ''' The result is inverted. An absent tblColumns.ID field reports True. Any error during the
+    ''' check is passed on to the caller.
     ''' </summary>
     Private Shared Function IsTrainingManager3DB(ByVal connectionString As String) As Boolean
         Dim result As Boolean
@@ -140,6 +140,7 @@ Public Class NotifyTrainingManagerBusinessLogic
             Dim helper As New DataHelper(connectionString)
             result = helper.VerifyFieldInDB("tblColumns", "ID")
         Catch ex As Exception
+            Throw
         End Try
         Return Not result
     End Function
