@@ -91,13 +91,12 @@ Public Class CreateDB
     ''' <returns></returns>
     ''' <remarks>This is used while upgradation of the DB . Version can be updated to avoid upgading of DB while DB has already been upgraded</remarks>
     Friend Shared Sub UpdateVersion(ByVal connectionString As String, ByVal Version As Integer)
-        ' Failures are swallowed, so the caller gets no signal when the version was not written.
+        ' Failures are passed on to the caller, so a version that was not written is reported.
         Try
             Dim dh As New DataHelper(connectionString)
             dh.UpdateDBVersion(Version)
         Catch exc As Exception
-            'handling empty code block
-            Dim ex As Exception = exc
+            Throw
         End Try
     End Sub
 
