@@ -459,6 +459,10 @@ Public Class DataHelper
 		' OLE DB binds "?" placeholders by position, so parameters are added in the same order as
 		' the column list. Auto-increment columns, DBNull values and names absent from the table
 		' schema are left out.
+		If String.IsNullOrEmpty(tableName) Then
+			tableName = row.Table.TableName
+		End If
+
 		For Each col As DataColumn In row.Table.Columns
 			If Not col.AutoIncrement AndAlso
 			   Not Convert.IsDBNull(row(col.ColumnName)) AndAlso
@@ -488,10 +492,6 @@ Public Class DataHelper
 			Return Nothing
 		End If
 
-		If String.IsNullOrEmpty(tableName) Then
-			tableName = row.Table.TableName
-		End If
-
 		cols.Insert(0, String.Format("INSERT INTO {0} (", tableName))
 		cols.AppendFormat(") VALUES ({0})", vals.ToString)
 		rtn.CommandText = cols.ToString()
@@ -506,6 +506,10 @@ Public Class DataHelper
 
 		Dim pkName As String = Nothing
 		Dim pkValue As String = Nothing
+		If String.IsNullOrEmpty(tableName) Then
+			tableName = row.Table.TableName
+		End If
+
 		For Each col As DataColumn In row.Table.Columns
 			Dim colName As String = col.ColumnName
 
@@ -536,10 +540,6 @@ Public Class DataHelper
 				rtn.Parameters.Add(newParam)
 			End If
 		Next
-
-		If String.IsNullOrEmpty(tableName) Then
-			tableName = row.Table.TableName
-		End If
 
 		columns.Insert(0, String.Format("UPDATE {0} SET ", tableName))
 		columns.AppendFormat(" WHERE {0}=?", pkName)
