@@ -117,7 +117,7 @@ Protected Overridable Sub ParentBindingSource_PositionChanged(ByVal sender As Ob
                 suffix += 1
             End If
         Loop
-        If suffix < 1000 Then
+        If suffix < 999 Then
             Return Number & IIf(suffix > 0, suffix, String.Empty)
         Else
             'cant generate a unique number
@@ -260,7 +260,12 @@ Protected Overridable Sub ParentBindingSource_PositionChanged(ByVal sender As Ob
             cnt.DataBindings.Clear()
             If TypeOf cnt Is hgComboBox Then DirectCast(cnt, hgComboBox).ClearBindings()
         Next
+        Dim oldControls(tlp.Controls.Count - 1) As Control
+        tlp.Controls.CopyTo(oldControls, 0)
         tlp.Controls.Clear()
+        For Each oldCnt As Control In oldControls
+            oldCnt.Dispose()
+        Next
         Try
             If Not IsNothing(ParentBindingSource) Then
                 Dim ds As DataSet = GetView.GetViewDataSource()
