@@ -115,6 +115,7 @@ Public Class EmployeeView
                 End If
                 'Set app status to display user is busy
                 frmMain.Enabled = False
+                Try
                 msg = String.Empty
                 msg = Language.GetSingleTonInstance.GetDisplayText("000250")
                 frmMain.StatusLabel.Text = msg
@@ -143,10 +144,12 @@ Public Class EmployeeView
 
                 ' Columns are exported in the grid's display order, limited to the visible fields.
                 GetViewDataBase.Reports.ExportList("Employee", ds, ReturnColumnOrder(gridViewEmployees, GetViewDataBase.GetVisibleViewFields), CreateListFromDictionary(GetViewDataBase.GetAllFields), saveFileDialog.FileName)
+                Finally
                 'Return application state to standard status
                 frmMain.Enabled = True
                 frmMain.StatusLabel.Text = Language.GetSingleTonInstance.GetDisplayText("000484")
                 frmMain.Cursor = Cursors.Default
+                End Try
             Case DialogResult.OK
                 EnableDisableControlsAsPerValidation(False)
             Case DialogResult.Cancel
