@@ -25,7 +25,7 @@ Public Class Helpers
         Else
           If IsNumeric(cNumber) Then
             If cNumber = "9" Then
-              cNewAlphaChar = IncrementString(cAlpha, maxlength) & CStr(0)
+              cNewAlphaChar = If(cAlpha = "", "1", IncrementString(cAlpha, maxlength)) & CStr(0)
             Else
               cNewAlphaChar = cAlpha & Val(cNumber) + 1
             End If
@@ -58,7 +58,7 @@ Public Class Helpers
         End If
       End If
     End If
-    If cNewAlphaChar.Length > maxlength Then cNewAlphaChar = cNewAlphaChar.Substring(0, maxlength - 1)
+    If cNewAlphaChar.Length > maxlength Then cNewAlphaChar = cNewAlphaChar.Substring(0, maxlength)
     Return cNewAlphaChar
   End Function
 
