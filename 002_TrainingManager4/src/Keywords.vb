@@ -41,21 +41,25 @@ Public Class Keywords
   ''' </summary>
   Public Function SaveChanges(ByVal tbl As DataTable) As Integer
     ' Only added and deleted rows are written. Edits to an existing value are not saved.
+    Dim count As Integer = 0
     For Each rw As DataRow In tbl.Rows
       If Not IsNothing(rw) Then
         Select Case rw.RowState
           Case DataRowState.Added
             InsertKeyword(CInt(rw("FieldID")), rw("OptionValue").ToString())
+            count += 1
           Case DataRowState.Deleted
             ' A deleted row only exposes its Original version. Reading the current version would
             ' throw.
             DeleteKeyword(CInt(rw("FieldID", DataRowVersion.Original)), rw("OptionValue", DataRowVersion.Original).ToString)
+            count += 1
         End Select
       End If
     Next
     ' Marks all rows unchanged so that a second call does not repeat the same inserts and
     ' deletes.
     tbl.AcceptChanges()
+    Return count
   End Function
 
 
