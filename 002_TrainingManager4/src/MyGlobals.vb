@@ -147,7 +147,7 @@ Public Class MyGlobals
             desEncrypt.Mode = CipherMode.ECB
 
             ' Get properties for encrypting.
-            bytesIn = Encoding.ASCII.GetBytes(OriginalPassword)
+            bytesIn = Encoding.UTF8.GetBytes(OriginalPassword)
             hashedPassword = Convert.ToBase64String( _
               desEncrypt.CreateEncryptor().TransformFinalBlock( _
               bytesIn, 0, bytesIn.Length))
@@ -180,7 +180,7 @@ Public Class MyGlobals
             ' Sets the mode to ECB, so no IV (Initialization Vector) is required.
 
             bytesIn = Convert.FromBase64String(Hashedpassword)
-            originalPassword = Encoding.ASCII.GetString( _
+            originalPassword = Encoding.UTF8.GetString( _
               desDecrypt.CreateDecryptor().TransformFinalBlock( _
               bytesIn, 0, bytesIn.Length))
             Return originalPassword
