@@ -47,20 +47,25 @@ Public Class NavBar
             Dim i As Image = titleBarGripBmp
 
             ' There is one line per row of the 7-pixel band, darkening from row 0 to row 6.
-            g.DrawLine(New Pen(titlebarColor1), rect.X, _
+            Using p1 As New Pen(titlebarColor1), p2 As New Pen(titlebarColor2), _
+                p3 As New Pen(titlebarColor3), p4 As New Pen(titlebarColor4), _
+                p5 As New Pen(titlebarColor5), p6 As New Pen(titlebarColor6), _
+                p7 As New Pen(titlebarColor7)
+            g.DrawLine(p1, rect.X, _
                 rect.Y, rect.X + rect.Width, rect.Y)
-            g.DrawLine(New Pen(titlebarColor2), rect.X, rect.Y + 1, _
+            g.DrawLine(p2, rect.X, rect.Y + 1, _
                 rect.X + rect.Width, rect.Y + 1)
-            g.DrawLine(New Pen(titlebarColor3), rect.X, rect.Y + 2, _
+            g.DrawLine(p3, rect.X, rect.Y + 2, _
                 rect.X + rect.Width, rect.Y + 2)
-            g.DrawLine(New Pen(titlebarColor4), rect.X, rect.Y + 3, _
+            g.DrawLine(p4, rect.X, rect.Y + 3, _
                 rect.X + rect.Width, rect.Y + 3)
-            g.DrawLine(New Pen(titlebarColor5), rect.X, rect.Y + 4, _
+            g.DrawLine(p5, rect.X, rect.Y + 4, _
                 rect.X + rect.Width, rect.Y + 4)
-            g.DrawLine(New Pen(titlebarColor6), rect.X, rect.Y + 5, _
+            g.DrawLine(p6, rect.X, rect.Y + 5, _
                 rect.X + rect.Width, rect.Y + 5)
-            g.DrawLine(New Pen(titlebarColor7), rect.X, rect.Y + 6, _
+            g.DrawLine(p7, rect.X, rect.Y + 6, _
                 rect.X + rect.Width, rect.Y + 6)
+            End Using
             ' This centres the grip image. For example, a width of 248 and an image 36 wide give X
             ' = 124 - 18 = 106.
             g.DrawImage(i, New Point(CInt(rect.X + (rect.Width / 2 - i.Width / 2)), rect.Y + 1))
