@@ -302,11 +302,11 @@ Public Class CustomQuery
 				If String.IsNullOrEmpty(value) Then
 					whereClause = String.Format("{0} <> ""{1}""", fieldName, value)
 				Else
-					whereClause = String.Format("{0} <> ""{1}"" OR {0} IS NULL OR {0} = ''", fieldName, value)
+					whereClause = String.Format("({0} <> ""{1}"" OR {0} IS NULL OR {0} = '')", fieldName, value)
 				End If
 			Case Else
 				If value.Length = 0 Then
-					whereClause = String.Format("{0} IS NULL OR {0} = ''", fieldName)
+					whereClause = String.Format("({0} IS NULL OR {0} = '')", fieldName)
 				Else
 					whereClause = String.Format("{0} LIKE ""%{1}%"" ", fieldName, value)
 				End If
@@ -326,8 +326,8 @@ Public Class CustomQuery
 		Dim args As New List(Of System.Data.OleDb.OleDbParameter)
 		args.Add(New OleDb.OleDbParameter("QueryName", queryName))
 		args.Add(New OleDb.OleDbParameter("ViewID", CInt(viewType)))
+		_queryName = queryName
 		If _queryID = 0 Then
-			_queryName = queryName
 			Dim commandText1 As String = "INSERT INTO tblQuery (QueryName, ViewID) VALUES (?, ?)"
 			_queryID = _datahelper.ExecuteInsertQuery(commandText1, args.ToArray())
 		Else
