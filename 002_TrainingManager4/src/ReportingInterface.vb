@@ -514,6 +514,9 @@ Public Class ReportingInterface
             Case Utilities.CatagoryType.TrainingStatus
                 Dim statusVw As StatusView = CType(getViewBase, StatusView)
                 Dim fieldsTobeShownInReport As List(Of String) = New List(Of String)
+                For Each curRowView As DataRowView In Me.chklbReport1FieldColumns.CheckedItems
+                    fieldsTobeShownInReport.Add(curRowView("ColumnName").ToString)
+                Next
                 mainReportHeading = "Training Expiration Report"
                 ShowReport(Of StatusView, TrainingStatus)(statusVw, MyGlobals.TrainingStatus, statusVw.gridViewStatus.SortOrder,
                                                           requestReportType, requestCategoryType, requestReportFileName,
@@ -609,7 +612,7 @@ Public Class ReportingInterface
 
         Dim viewData As DataSet = Nothing
 
-        If reqReportType = ReportType.CurrentView Then
+        If reqReportType = ReportType.CurrentRecord Then
             viewData = myViewDB.GetRecord(myView.CurrentRecordID)
         Else
             viewData = myView.GetViewDataSource(myView.GetSortColumn(), mySortOrder)
