@@ -326,9 +326,9 @@ Public Class Reports
                     ElseIf TypeOf ctrl Is DataDynamics.ActiveReports.Picture Then
                         Dim objPicture As DataDynamics.ActiveReports.Picture = CType(ctrl, DataDynamics.ActiveReports.Picture)
                         ' The template image stays unless the configured logo file exists.
-                        ' Image.FromFile keeps the file locked while the image is alive.
+                        ' The logo is copied into memory, so the file is not held open.
                         If Not String.IsNullOrEmpty(My.Settings.LogoPath) And File.Exists(My.Settings.LogoPath) Then
-                            objPicture.Image = System.Drawing.Image.FromFile(My.Settings.LogoPath)
+                            objPicture.Image = LoadLogoImage(My.Settings.LogoPath)
                         End If
                     ElseIf TypeOf ctrl Is DataDynamics.ActiveReports.Label Then
                         Dim lbl As DataDynamics.ActiveReports.Label = CType(ctrl, DataDynamics.ActiveReports.Label)
@@ -544,14 +544,11 @@ Public Class Reports
                         ' Rows are 0.31 apart. Three fields from Y 0.05 put labels at 0.05, 0.36
                         ' and 0.67, and leave Y at 0.98.
                         axisToBeIncrement += 0.31
+                        ' The section grows 0.25 for each row added.
+                        oSection.Height += 0.25
                         ' Column names are unique within a table, so the first match is the only
                         ' one.
                         Exit For
-                    Else
-                        ' The section grows 0.25 for every column compared before the match. A
-                        ' field in the third column adds 0.5, and a name matching no column adds
-                        ' 0.25 per column.
-                        oSection.Height += 0.25
                     End If
 
                 Next
@@ -583,7 +580,7 @@ Public Class Reports
                         If TypeOf control Is Picture Then
                             Dim objPicture As DataDynamics.ActiveReports.Picture = CType(control, DataDynamics.ActiveReports.Picture)
                             If Not String.IsNullOrEmpty(My.Settings.LogoPath) And File.Exists(My.Settings.LogoPath) Then
-                                objPicture.Image = System.Drawing.Image.FromFile(My.Settings.LogoPath)
+                                objPicture.Image = LoadLogoImage(My.Settings.LogoPath)
                             End If
                         ElseIf TypeOf control Is Label Then
                             If control.Tag = "Title" Then
@@ -671,6 +668,12 @@ Public Class Reports
 
 
     End Sub
+
+    Private Function LoadLogoImage(ByVal path As String) As System.Drawing.Image
+        Using img As System.Drawing.Image = System.Drawing.Image.FromFile(path)
+            Return New System.Drawing.Bitmap(img)
+        End Using
+    End Function
 
     ''' <summary>
     ''' This gives the column width in inches for FieldCount equal columns. Portrait covers 1–4 and
@@ -1256,7 +1259,7 @@ Public Class Reports
             ' The header falls back to the built-in small icon when no logo file is configured or
             ' the file is not found.
             If Not String.IsNullOrEmpty(My.Settings.LogoPath) And File.Exists(My.Settings.LogoPath) Then
-                CompanyLogo.Image = System.Drawing.Image.FromFile(My.Settings.LogoPath)
+                CompanyLogo.Image = LoadLogoImage(My.Settings.LogoPath)
             Else
                 CompanyLogo.Image = My.Resources.TrainingManagerIconSmall
             End If
@@ -1438,7 +1441,7 @@ Public Class Reports
             .SizeMode = DataDynamics.ActiveReports.SizeModes.Zoom
             .PictureAlignment = DataDynamics.ActiveReports.PictureAlignment.TopLeft
             If Not String.IsNullOrEmpty(My.Settings.LogoPath) And File.Exists(My.Settings.LogoPath) Then
-                CompanyLogo.Image = System.Drawing.Image.FromFile(My.Settings.LogoPath)
+                CompanyLogo.Image = LoadLogoImage(My.Settings.LogoPath)
             Else
                 CompanyLogo.Image = My.Resources.TrainingManagerIconLarge
             End If
