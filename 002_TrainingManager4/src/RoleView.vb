@@ -63,6 +63,7 @@ Public Class RoleView
         ' The main form stays disabled until the export ends. Every exit path below must re-enable
         ' it and reset the cursor.
         frmMain.Enabled = False
+        Try
         Dim strstatus As String = String.Empty
         strstatus = Language.GetSingleTonInstance().GetDisplayText("000250")
         frmMain.StatusLabel.Text = strstatus
@@ -89,9 +90,11 @@ Public Class RoleView
         ' Columns are written in the grid's current display order, limited to the visible view
         ' fields.
         GetViewDataBase.Reports.ExportList("Role", ds, ReturnColumnOrder(gridViewRoles, GetViewDataBase.GetVisibleViewFields), CreateListFromDictionary(Me.GetViewDataBase.GetAllFields), saveFileDialog.FileName)
+        Finally
         frmMain.Enabled = True
         frmMain.StatusLabel.Text = Language.GetSingleTonInstance().GetDisplayText("000484")
         frmMain.Cursor = Cursors.Default
+        End Try
     End Sub
     'Call subreports for the dashboard and single record detail
     Private Sub SubReportCallback(ByVal sender As Object, ByVal e As SubreportProcessingEventArgs)
@@ -119,6 +122,7 @@ Public Class RoleView
                 e.DataSources.Add(New ReportDataSource(e.DataSourceNames(0), CType(newTable, DataTable)))
             End If
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 
