@@ -70,8 +70,8 @@ Public Class Training
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Function GetTrainingExpirationDays(trainingID As Integer) As Integer
-        ' The result is 0 when there is no row, when ExpiresInDays is null, or when any exception
-        ' occurs, so callers cannot tell these cases from a real 0.
+        ' The result is 0 when there is no row or when ExpiresInDays is null, so callers cannot
+        ' tell these cases from a real 0. A database error is passed on to the caller.
         Try
             Dim query As String = String.Format("SELECT ExpiresInDays from tblTraining WHERE TrainingID={0}", trainingID)
             Dim obj As Object = DataHelper.ExecuteScalar(query)
@@ -79,7 +79,7 @@ Public Class Training
                 Return CInt(obj)
             End If
         Catch ex As Exception
-            'do nothing just return nothing.
+            Throw
         End Try
     End Function
 

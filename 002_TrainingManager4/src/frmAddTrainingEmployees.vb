@@ -11,7 +11,11 @@ Public Class frmAddTrainingEmployees
     Friend Sub LoadDialog(ByVal trainingID As Integer)
         _trainingID = trainingID
         LoadLanguage()
-        _trainingExpirationDays = MyGlobals.Training.GetTrainingExpirationDays(_trainingID)
+        Try
+            _trainingExpirationDays = MyGlobals.Training.GetTrainingExpirationDays(_trainingID)
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
         _trainingName = MyGlobals.Training.GetTrainingName(_trainingID)
         ' An empty name keeps the default heading text.
         If Not String.IsNullOrEmpty(_trainingName) Then DialogBoxHeadingControl1.HeadingText = _trainingName

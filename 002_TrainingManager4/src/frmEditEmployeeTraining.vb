@@ -67,11 +67,11 @@ Public Class frmEditEmployeeTraining
         End Try
 
         Try
-            ' If the lookup fails, _expirationDays stays 0, and any value of 0 or less turns off
-            ' the automatic expiration date.
+            ' If the lookup fails, the error is shown and _expirationDays stays 0, and any value of
+            ' 0 or less turns off the automatic expiration date.
             _expirationDays = MyGlobals.Training.GetTrainingExpirationDays(_trainingID)
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
 
         DbDateTimePickerDateQualified.Value = row("DateQualified")
