@@ -50,6 +50,7 @@ Partial Public Class TrainingEventDetailsInfoPanel
 
                     Catch ex As Exception
                         MsgBox(ex.Message)
+                        Return
                     End Try
 
                     ' AddNew makes the new row Current, so the dialog's values are written onto
@@ -119,10 +120,11 @@ Partial Public Class TrainingEventDetailsInfoPanel
     Private Sub btnEmailAttendees_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEmailAttendees.Click
         Dim drv As DataRowView
         Dim dlg As frmEmailAttendees
-        drv = CType(ParentBindingSource.Current, DataRowView)
-        ' DBNull fields become empty strings through ToString, but CDate and CInt need
-        ' TrainingEventDate and TrainingEventID to hold values.
-        dlg = New frmEmailAttendees(drv.Row.Item("TrainingName").ToString, drv.Row.Item("TrainingEventName").ToString, drv.Row.Item("TrainingEventLocation").ToString, CDate(drv.Row.Item("TrainingEventDate")).ToShortDateString, drv.Row.Item("TrainingEventNotes").ToString, CInt(drv.Row.Item("TrainingEventID")))
+        drv = TryCast(ParentBindingSource.Current, DataRowView)
+        If drv Is Nothing Then Return
+        ' DBNull fields become empty strings through ToString, and so does a DBNull
+        ' TrainingEventDate; CInt needs TrainingEventID to hold a value.
+        dlg = New frmEmailAttendees(drv.Row.Item("TrainingName").ToString, drv.Row.Item("TrainingEventName").ToString, drv.Row.Item("TrainingEventLocation").ToString, If(Convert.IsDBNull(drv.Row.Item("TrainingEventDate")), String.Empty, CDate(drv.Row.Item("TrainingEventDate")).ToShortDateString), drv.Row.Item("TrainingEventNotes").ToString, CInt(drv.Row.Item("TrainingEventID")))
         Try
             dlg.ShowDialog()
         Finally
