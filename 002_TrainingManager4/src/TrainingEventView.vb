@@ -116,7 +116,7 @@ Public Class TrainingEventView
             End If
 
         Catch ex As Exception
-
+            System.Diagnostics.Trace.TraceError(ex.ToString())
         End Try
     End Sub
     Friend Overrides Function GetSortColumn() As String
