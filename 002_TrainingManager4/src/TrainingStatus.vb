@@ -124,9 +124,14 @@ Public Class TrainingStatus
             Else
                 s = String.Format(" {0}", GetQueryWhereClause(customQueryID))
                 ' This swaps the clause's leading WHERE for AND. For example, " " & " WHERE x"
-                ' gives Substring(8) = "x", which becomes "AND x". A clause shorter than eight
-                ' characters after the prefix throws ArgumentOutOfRangeException.
-                s = "AND " & s.Substring(8)
+                ' gives Substring(8) = "x", which becomes " AND x". An empty clause adds nothing.
+                ' A non-empty clause shorter than eight characters after the prefix throws
+                ' ArgumentOutOfRangeException.
+                If String.IsNullOrWhiteSpace(s) Then
+                    s = String.Empty
+                Else
+                    s = " AND " & s.Substring(8)
+                End If
             End If
 
             sql.Append(s)
