@@ -98,6 +98,7 @@ Public Class TrainingView
         ' The main window stays disabled until the export ends. Every exit path below must
         ' re-enable it and reset the cursor and status text.
         frmMain.Enabled = False '[Enable/Disable before starting long operation]
+        Try
         Dim errormsg As String = String.Empty
         errormsg = Language.GetSingleTonInstance().GetDisplayText("000250")
         frmMain.StatusLabel.Text = errormsg
@@ -126,9 +127,11 @@ Public Class TrainingView
         ' Columns follow the grid's display order, limited to visible fields. The full field
         ' dictionary is also passed as a list.
         Me.GetViewDataBase.Reports.ExportList("Training", recordSet, Me.ReturnColumnOrder(Me.gridViewTraining, Me.GetViewDataBase.GetVisibleViewFields), Me.CreateListFromDictionary(Me.GetViewDataBase.GetAllFields), saveFileDialog.FileName)
-        frmMain.Enabled = True '[Enable/Disable before starting long operation]
-        frmMain.StatusLabel.Text = Language.GetSingleTonInstance().GetDisplayText("000484")
-        frmMain.Cursor = Cursors.Default
+        Finally
+            frmMain.Enabled = True '[Enable/Disable before starting long operation]
+            frmMain.StatusLabel.Text = Language.GetSingleTonInstance().GetDisplayText("000484")
+            frmMain.Cursor = Cursors.Default
+        End Try
     End Sub
 
     ''' <summary>
