@@ -292,7 +292,7 @@ Partial Public Class ViewBase
     End Sub
 
     Friend Sub DeleteRecord()
-        SavePendingChanges()
+        If Not SavePendingChanges() Then Exit Sub
         ' Zero means there is no current row or its key is null, so there is nothing to delete.
         If Me.CurrentRecordID = 0 Then
             Exit Sub
@@ -500,7 +500,7 @@ Partial Public Class ViewBase
 
                 End With
             Catch ex As System.Exception
-
+                MsgBox(ex.Message)
 
             End Try
         End If
@@ -876,7 +876,7 @@ Partial Public Class ViewBase
     ''' Pending edits are offered for saving before the grid is reloaded for the new options.
     ''' </summary>
     Private Sub _viewOptions_ViewOptionsChanged(ByVal sender As ViewOptionsBase, ByVal e As System.EventArgs) Handles _viewOptions.ViewOptionsChanged
-        SavePendingChanges()
+        If Not SavePendingChanges() Then Exit Sub
         RefreshData()
     End Sub
 
