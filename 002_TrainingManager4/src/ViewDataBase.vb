@@ -292,7 +292,7 @@ Public MustInherit Class ViewDataBase
     End Sub
 
     Friend Shared Function GetTableName(viewID As ViewTypes) As String
-        Dim tblNames() As String = {"tblEmployee", "tblTraining", "tblRole", "tblTrainingEvent", String.Empty}
+        Dim tblNames() As String = {"tblEmployee", "tblTraining", "tblRole", "tblTrainingEvent", String.Empty, String.Empty, String.Empty}
         Return tblNames(viewID)
     End Function
 
