@@ -7,6 +7,7 @@ Public Class frmAddTrainingEmployees
     Private _tblEmployeesWithoutTraining As DataTable
     Private _trainingExpirationDays As Integer
     Private _trainingName As String
+    Private _saveFailed As Boolean
 
     Friend Sub LoadDialog(ByVal trainingID As Integer)
         _trainingID = trainingID
@@ -25,6 +26,7 @@ Public Class frmAddTrainingEmployees
             dataset = MyGlobals.Training.GetEmployeesWithoutTraining(_trainingID)
         Catch ex As Exception
             MsgBox(ex.Message)
+            Exit Sub
         End Try
         If Not IsNothing(dataset) Then
             _tblEmployeesWithoutTraining = dataset.Tables(0)
@@ -110,6 +112,7 @@ Public Class frmAddTrainingEmployees
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
         SaveChanges()
+        If _saveFailed Then Return
         Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub
@@ -118,6 +121,8 @@ Public Class frmAddTrainingEmployees
         'for each of the items (rows) checked, insert EmployeeTraining  
         'record into the database/dataset/bindingSourceEmployeeTraining 
         Dim updateNotes As String
+        Dim savedIndices As New List(Of Integer)
+        _saveFailed = False
         Try
             ' CheckedIndices are list indices, which match row indices in
             ' _tblEmployeesWithoutTraining.
@@ -149,10 +154,18 @@ Public Class frmAddTrainingEmployees
                     End If
                 End If
                 MyGlobals.Employee.AddTraining(employeeID, _trainingID, dateQualified, expirationDate, updateNotes)
+                savedIndices.Add(itemIndex)
             Next itemIndex
         Catch ex As Exception
+            _saveFailed = True
             MsgBox(ex.Message)
         End Try
+        If _saveFailed Then
+            ' Saved employees are unticked so that pressing OK again only adds the rest.
+            For Each savedIndex As Integer In savedIndices
+                CheckedListBoxEmployees.SetItemChecked(savedIndex, False)
+            Next
+        End If
     End Sub
 
     Private Sub DbDateTimePickerDateQualified_ValueChanged(ByVal sender As Object, _
