@@ -93,6 +93,7 @@ Public Class Main_ViewsColumns
     Public Sub M49_ConfigureColumns_UpDownWidthVisible_ResetAll331_LastVisible332()
         Rows()
         P.Start()
+        Dim movedWidth As String = Nothing
         Dim edit As Action(Of Form) =
             Sub(f)
                 Dim c = CType(f, frmConfigureColumns)
@@ -100,6 +101,7 @@ Public Class Main_ViewsColumns
                 c.btnMoveFieldUp.PerformClick()
                 c.listBoxFields.SelectedIndex = 2
                 c.btnMoveFieldDown.PerformClick()
+                movedWidth = c.txtWidth.Text
                 c.listBoxFields.SelectedIndex = 0
                 c.txtWidth.Text = "123"
                 Raise(c.txtWidth, "OnLostFocus", EventArgs.Empty)
@@ -108,6 +110,7 @@ Public Class Main_ViewsColumns
                 c.btnOK.PerformClick()
             End Sub
         Assert.Single(P.Click("mnuConfigureColumns", edit))
+        Assert.Equal("200", movedWidth)
         Assert.Equal("True 0 123 | -1 0 123", Layout(0, "EmployeeEmail"))
         Assert.Equal("True 1 150 | -1 1 150", Layout(0, "EmployeeName"))
         Assert.Equal("True 2 60 | -1 2 60", Layout(0, "InActive"))

@@ -120,21 +120,26 @@ Public Class frmConfigureColumns
     Private Sub listBoxFields_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles listBoxFields.SelectedIndexChanged
         ' SelectedIndex is -1 while the list is being cleared.
         If listBoxFields.SelectedIndex > -1 Then
+            RefreshLocalData()
             txtWidth.Text = _colDS.Tables(0).Rows(listBoxFields.SelectedIndex)("Width")
             ' The shown width is kept so LostFocus stores a width only when the user changed it.
             _currentWidth = txtWidth.Text
             cbVisible.Checked = _colDS.Tables(0).Rows(listBoxFields.SelectedIndex)("Visible")
             _currentVisible = cbVisible.Checked
-            RefreshLocalData()
         End If
 
         cbVisible.Checked = _currentVisible
     End Sub
 
     Private Sub txtWidth_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtWidth.LostFocus
-        ' Nothing is stored if the width box was never filled or still holds the loaded value.
+        ' Nothing is stored if the width box was never filled or still holds the loaded or last stored value.
         If String.IsNullOrEmpty(_currentWidth) OrElse (_currentWidth = txtWidth.Text) Then Return
+        If String.IsNullOrEmpty(txtWidth.Text) Then
+            txtWidth.Text = _currentWidth
+            Return
+        End If
         _viewData.StoreColumnWidth(_viewData.ViewType, _colDS.Tables(0).Rows(listBoxFields.SelectedIndex)(_colDS.Tables(0).Columns("ColumnName")), CInt(txtWidth.Text))
+        _currentWidth = txtWidth.Text
     End Sub
 
     Private Sub RefreshLocalData()
@@ -197,7 +202,7 @@ Public Class frmConfigureColumns
         Dim textAfterUpdate As String = String.Empty
 
         If textToValidate.SelectionLength > 0 Then
-            textAfterUpdate = textToValidate.Text.Replace(textToValidate.SelectedText, String.Empty)
+            textAfterUpdate = textToValidate.Text.Remove(textToValidate.SelectionStart, textToValidate.SelectionLength)
         Else
             textAfterUpdate = textToValidate.Text
         End If
