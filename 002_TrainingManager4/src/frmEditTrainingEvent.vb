@@ -64,6 +64,7 @@ Public Class frmEditTrainingEvent
                 lblTrainingName.Text = stbTrainingName.ToString()
             End If
         Catch ex As Exception
+            MsgBox(ex.Message)
 
         End Try
     End Sub
