@@ -86,8 +86,12 @@ Public Class Main_RecordEvents
             Assert.Contains("From: tm@example.org", mail)
             Assert.Contains("Subject: " & String.Format(Text("000269"), "First Aid", #4/1/2030#.ToShortDateString()), mail)
         End Using
-        Dim draft = Main_Startup.Opened(Sub() Press(v.TrainingEventDetailsInfoPanel1.btnEmailAttendees, Work(Of frmEmailAttendees)(Sub(d) d.btnAlternateEmail.PerformClick())))
-        Assert.StartsWith("mailto:ann@example.org?subject=" & String.Format(Text("000269"), "First Aid", #4/1/2030#.ToShortDateString()), draft)
+        Dim draft = Main_Startup.Opened(Sub() Press(v.TrainingEventDetailsInfoPanel1.btnEmailAttendees, Work(Of frmEmailAttendees)(Sub(d)
+                                                                                                                          d.txtTrainingEventNotes.Text = "boots & gloves"
+                                                                                                                          d.btnAlternateEmail.PerformClick()
+                                                                                                                      End Sub)))
+        Assert.StartsWith("mailto:ann@example.org?subject=" & String.Format(Text("000269"), "First%20Aid", Uri.EscapeDataString(#4/1/2030#.ToShortDateString())), draft)
+        Assert.Contains("boots%20%26%20gloves", draft)
     End Sub
 
     <Fact>

@@ -36,8 +36,8 @@ Public Class frmEmailAttendees
             End If
 
             'prepare email
-            Dim client As New Net.Mail.SmtpClient(My.Settings.SMTPServer)
-            Dim mmsg As New Net.Mail.MailMessage
+            Using client As New Net.Mail.SmtpClient(My.Settings.SMTPServer)
+            Using mmsg As New Net.Mail.MailMessage
 
 
             'Add the valid recipients
@@ -87,6 +87,8 @@ Public Class frmEmailAttendees
             ' Closes only after a successful Send, so on failure the dialog stays open for another
             ' try or the other send path.
             Me.Close()
+            End Using
+            End Using
         Catch ex As Exception
             Dim Template As String = String.Empty
             Template = Language.GetSingleTonInstance().GetDisplayText("000271")
@@ -132,14 +134,14 @@ Public Class frmEmailAttendees
             Process.Start( _
             String.Format("mailto:{0}?subject={1}&body={2}", _
             RecipientsStringSB.ToString(), _
-            String.Format(Template, txtTrainingName.Text, txtTrainingEventDate.Text), _
+            String.Format(Template, Uri.EscapeDataString(txtTrainingName.Text), Uri.EscapeDataString(txtTrainingEventDate.Text)), _
             String.Format(MsgBody, _
             "%0D%0A", _
-            txtTrainingName.Text, _
-            txtTrainingEventName.Text, _
-            txtTrainingEventLocation.Text, _
-            txtTrainingEventDate.Text, _
-            txtTrainingEventNotes.Text, _
+            Uri.EscapeDataString(txtTrainingName.Text), _
+            Uri.EscapeDataString(txtTrainingEventName.Text), _
+            Uri.EscapeDataString(txtTrainingEventLocation.Text), _
+            Uri.EscapeDataString(txtTrainingEventDate.Text), _
+            Uri.EscapeDataString(txtTrainingEventNotes.Text), _
             MyGlobals.TrainingEvent.GetAllFields("TrainingName").FieldLabel, _
             MyGlobals.TrainingEvent.GetAllFields("TrainingEventName").FieldLabel, _
             MyGlobals.TrainingEvent.GetAllFields("TrainingEventLocation").FieldLabel, _
