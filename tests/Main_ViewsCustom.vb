@@ -147,16 +147,20 @@ Public Class Main_ViewsCustom
                                               k.btnAdd.PerformClick()
                                           Next
                                           pick(k, "Night")
+                                          k.txtModifyDelete.Text = "DAY"
+                                          k.btnModify.PerformClick()
+                                          pick(k, "Night")
                                           k.txtModifyDelete.Text = "Late"
                                           k.btnModify.PerformClick()
                                           pick(k, "Day")
                                           k.btnDelete.PerformClick()
                                           k.btnCancel.PerformClick()
                                       End Sub
-        Dim seen = Press(combo.btnEditItems, work, DialogResult.OK, DialogResult.Yes)
-        Assert.Equal(3, seen.Count)
+        Dim seen = Press(combo.btnEditItems, work, DialogResult.OK, DialogResult.OK, DialogResult.Yes)
+        Assert.Equal(4, seen.Count)
         Assert.Contains(Text("000462"), seen(1))
-        Assert.Contains(Text("000513"), seen(2))
+        Assert.Contains(Text("000462"), seen(2))
+        Assert.Contains(Text("000513"), seen(3))
         Assert.Equal("Late", Q("SELECT group_concat(OptionValue) FROM tblFieldOptionValues"))
         Assert.Equal({"Late"}, combo.ComboBox1.Items.Cast(Of String))
     End Sub

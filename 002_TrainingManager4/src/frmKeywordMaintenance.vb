@@ -158,6 +158,11 @@ Public Class frmKeywordMaintenance
             EnableControls()
             Return
         End If
+        Dim found As Integer = ListBoxKeywords.FindStringExact(_modifiedKeyword)
+        If found <> -1 AndAlso found <> ListBoxKeywords.SelectedIndex Then
+            MsgBox(Language.GetSingleTonInstance.GetDisplayText("000462"))
+            Return
+        End If
         rowView = CType(ListBoxKeywords.SelectedItem, DataRowView)
         If Not IsNothing(rowView) Then
             ' A rename deletes the old row and adds a new one. The deleted row drops out of the
