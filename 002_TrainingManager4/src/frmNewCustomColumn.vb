@@ -142,7 +142,7 @@ Public Class frmNewCustomColumn
         Next
         ' A name that is empty or made only of ':' and '-' fails, e.g. "--:". Spaces-only input
         ' arrives here already trimmed to empty.
-        validFound = If(String.IsNullOrEmpty(columnName.Replace(":", String.Empty).Replace("-", String.Empty)), False, True)
+        validFound = validFound AndAlso Not String.IsNullOrEmpty(columnName.Replace(":", String.Empty).Replace("-", String.Empty))
 
         Return validFound
     End Function
