@@ -211,11 +211,11 @@ Public Class frmQueryDetails
 
     Private Sub SaveChanges()
         Try
-            Dim changesFound As Boolean = False
+            Dim changesFound As Boolean = _dataChanged
             For Each control As QueryItemControl In PanelQueryItems.Controls
-                ' Only visible item controls with changes count. A change to the query name alone
-                ' sets _dataChanged but not this flag, so it still gets the no-changes message.
-                If control.HasChanges = True And control.Visible Then
+                ' Visible item controls with changes count, as do hidden (removed) item controls
+                ' and a change to the query name.
+                If (control.HasChanges = True And control.Visible) Or Not control.Visible Then
                     changesFound = True
                 End If
             Next
@@ -253,7 +253,7 @@ Public Class frmQueryDetails
             If ex.Message.Contains("The changes you requested to the table were not successful because they would create duplicate values in the index, primary key, or relationship.  Change the data in the field or fields that contain duplicate data, remove the index, or redefine the index to permit duplicate entries and try again.") Then
                 MsgBox(String.Format(Language.GetSingleTonInstance.GetDisplayText("000467"), vbNewLine, ex.Message))
             Else
-                MsgBox(String.Format(Language.GetSingleTonInstance.GetDisplayText("000423"), vbNewLine, ex.Message))
+                MsgBox(ex.Message)
             End If
             Me.DialogResult = Windows.Forms.DialogResult.Abort
         Catch ex As Exception
