@@ -123,6 +123,7 @@ Public Class frmReport
             Dim myPDFExport As New DataDynamics.ActiveReports.Export.Pdf.PdfExport
             myPDFExport.Export(Viewer1.Document, SFD.FileName)
         End If
+        SFD.Dispose()
 
     End Sub
     Private Sub ExportXLS()
@@ -136,6 +137,7 @@ Public Class frmReport
             Dim myPDFExport As New DataDynamics.ActiveReports.Export.Xls.XlsExport
             myPDFExport.Export(Viewer1.Document, SFD.FileName)
         End If
+        SFD.Dispose()
 
     End Sub
     Private Sub EmailPDF()
