@@ -105,6 +105,7 @@ Public Class frmSendEmail
                     MsgBox(ex.Message)
                 Finally
                     Me.Cursor = Cursors.Default
+                    smtp.Dispose()
                     smtp = Nothing
                     ' Releases the file handle held by the attachment; without this step the
                     ' delete below fails.
