@@ -62,12 +62,10 @@ Public Class frmUpgrade
         ' DbVersionType overload is a different method that only copies data.
         Me._upgradedDatabaseFile = UpgradeDatabase(txtOriginalDatabase.Text, txtNewDatabase.Text, My.Application.Info.Version.Major)
 
-        ' The saved path is whatever the upgrade returned, so it is empty after a failed upgrade.
-        My.Settings.DatabasePath = Me._upgradedDatabaseFile
-        My.Settings.Save()
-
-        ' On failure the dialog stays open.
+        ' On failure the dialog stays open and the saved path is kept.
         If Not String.IsNullOrEmpty(Me._upgradedDatabaseFile) Then
+            My.Settings.DatabasePath = Me._upgradedDatabaseFile
+            My.Settings.Save()
             Me.DialogResult = DialogResult.OK
             Me.Close()
         End If
@@ -160,9 +158,13 @@ Public Class frmUpgrade
             Dim oldConnectionInfo As New ConnectionInfo(oldFileName)
             'make sure about the location of the new database
             Dim newConnectionInfo As New ConnectionInfo(newFileName)
-            ' Only TM2 and TM3 run a branch below. TM4, or None when detection failed, skips both
-            ' and still reaches the success message.
+            ' Only TM2 and TM3 run a branch below. None, when detection failed, returns an empty
+            ' string; any other version ends in the Catch below.
             Dim trainingManagerVersion As Utilities.DbVersionType = Me.GetTrainingManagerVersion(oldConnectionInfo)
+            If trainingManagerVersion = Utilities.DbVersionType.None Then
+                btnCancel.Enabled = True
+                Return String.Empty
+            End If
 
 
             '
@@ -177,7 +179,10 @@ Public Class frmUpgrade
                 ' not this method again. It writes the version 2 data into a temporary "Copy of
                 ' <name>" file in the new file's folder.
                 Dim TM2UpgradedCopy As String = Me.UpgradeDatabase(oldFileName, tmpFileName, trainingManagerVersion)
-                If String.IsNullOrEmpty(TM2UpgradedCopy) Then Return String.Empty
+                If String.IsNullOrEmpty(TM2UpgradedCopy) Then
+                    btnCancel.Enabled = True
+                    Return String.Empty
+                End If
                 oldConnectionInfo = New ConnectionInfo(TM2UpgradedCopy)
                 newConnectionInfo = New ConnectionInfo(newFileName)
 
@@ -192,6 +197,8 @@ Public Class frmUpgrade
             ElseIf trainingManagerVersion = Utilities.DbVersionType.TM3 Then
                 CreateDB.UpgradeTM3To4(oldFileName, newFileName)
                 UpgradeTM3To4DB(oldConnectionInfo, newConnectionInfo)
+            Else
+                Throw New Exception(Language.GetSingleTonInstance.GetDisplayText("000397"))
             End If
 
             MsgBox(String.Format(Language.GetSingleTonInstance.GetDisplayText("000408"), vbCrLf), MsgBoxStyle.Information, Language.GetSingleTonInstance.GetDisplayText("000409"))
