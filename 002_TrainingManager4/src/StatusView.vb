@@ -75,6 +75,7 @@ Public Class StatusView
         ' Every exit after this point must re-enable the main form and reset its cursor and status
         ' text, as the empty-data branch does.
         frmMain.Enabled = False
+        Try
 
         Dim Msg As String = String.Empty
         Msg = Language.GetSingleTonInstance.GetDisplayText("000250")
@@ -98,9 +99,11 @@ Public Class StatusView
 
         dsEmployees.Tables(0).TableName = "TrainingStatus"
         GetViewDataBase.Reports.ExportList("TrainingStatus", dsEmployees, ReturnColumnOrder(gridViewStatus, GetViewDataBase.GetVisibleViewFields(), ViewDataBase.ViewTypes.TrainingStatus), CreateListFromDictionary(Me.GetViewDataBase.GetAllFields()), saveFileDialog.FileName)
-        frmMain.Enabled = True
-        frmMain.StatusLabel.Text = Language.GetSingleTonInstance.GetDisplayText("000484") '"Done..."
-        frmMain.Cursor = Cursors.Default
+        Finally
+            frmMain.Enabled = True
+            frmMain.StatusLabel.Text = Language.GetSingleTonInstance.GetDisplayText("000484") '"Done..."
+            frmMain.Cursor = Cursors.Default
+        End Try
     End Sub
 
     ''' <summary>

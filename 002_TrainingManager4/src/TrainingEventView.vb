@@ -57,6 +57,7 @@ Public Class TrainingEventView
         End If
 
         frmMain.Enabled = False
+        Try
         statusMessage = String.Empty
         statusMessage = Language.GetSingleTonInstance().GetDisplayText("000250")
         frmMain.StatusLabel.Text = statusMessage
@@ -85,10 +86,12 @@ Public Class TrainingEventView
         ' Column order comes from the grid's display order of the visible fields, so hidden and
         ' reordered columns carry into the export.
         Me.GetViewDataBase.Reports.ExportList("TrainingEvent", dsDataSource, ReturnColumnOrder(gridViewTrainingEvent, GetViewDataBase.GetVisibleViewFields), CreateListFromDictionary(Me.GetViewDataBase.GetAllFields()), saveFileDialog.FileName)
-        frmMain.Enabled = True
+        Finally
+            frmMain.Enabled = True
 
-        frmMain.StatusLabel.Text = Language.GetSingleTonInstance().GetDisplayText("000484")
-        frmMain.Cursor = Cursors.Default
+            frmMain.StatusLabel.Text = Language.GetSingleTonInstance().GetDisplayText("000484")
+            frmMain.Cursor = Cursors.Default
+        End Try
     End Sub
     Private Sub SubReportCallback(ByVal sender As Object, ByVal e As Microsoft.Reporting.WinForms.SubreportProcessingEventArgs)
         Try
