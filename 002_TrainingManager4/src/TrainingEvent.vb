@@ -35,7 +35,7 @@ Public Class TrainingEvent
 
 
         Dim trainingID As Integer
-        Dim weeks As Integer
+        Dim days As Integer
 
         Dim sql As String = "SELECT te.*,t.TrainingName from tblTrainingEvent te LEFT JOIN tblTraining t on te.TrainingId=t.TrainingID "
 
@@ -54,10 +54,10 @@ Public Class TrainingEvent
                 sql &= "WHERE TrainingEventDate > Now()"
 
             Case BuiltInQueries.upcoming
-                If Not String.IsNullOrEmpty(params(0)) AndAlso IsNumeric(params(0)) Then weeks = params(0)
-                ' If params(0) is empty or non-numeric, weeks stays 0. The condition then becomes
+                If Not String.IsNullOrEmpty(params(0)) AndAlso IsNumeric(params(0)) Then days = params(0)
+                ' If params(0) is empty or non-numeric, days stays 0. The condition then becomes
                 ' date < Now() AND date > Now(), which returns no rows.
-                sql &= String.Format("WHERE TrainingEventDate < (Now()+{0}) AND TrainingEventDate > Now()", weeks)
+                sql &= String.Format("WHERE TrainingEventDate < (Now()+{0}) AND TrainingEventDate > Now()", days)
 
             Case Else
                 ' The clause is appended as-is, so it has to supply its own WHERE keyword.

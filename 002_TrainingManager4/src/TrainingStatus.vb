@@ -53,7 +53,7 @@ Public Class TrainingStatus
                                              ByVal sort As String, _
                                              ByVal sortorder As SortOrder) As DataSet
 
-        Dim weeks As Integer
+        Dim days As Integer
         Dim trainingRoleId As Integer
         Dim roleId As Integer
         Dim sql As New System.Text.StringBuilder
@@ -78,10 +78,10 @@ Public Class TrainingStatus
                 sql.Append(" WHERE ExpirationDate < Now() AND e.InActive = 0")
 
             Case BuiltInQueries.WithExpiringCertifications
-                If Not String.IsNullOrEmpty(params(0)) AndAlso IsNumeric(params(0)) Then weeks = params(0)
-                ' weeks defaults to 0, which yields only records already expired. There is no
+                If Not String.IsNullOrEmpty(params(0)) AndAlso IsNumeric(params(0)) Then days = params(0)
+                ' days defaults to 0, which yields only records already expired. There is no
                 ' lower bound, so expired records are always included.
-                sql.AppendFormat(" WHERE ExpirationDate  < (Now()+{0}) AND e.InActive = 0", weeks)
+                sql.AppendFormat(" WHERE ExpirationDate  < (Now()+{0}) AND e.InActive = 0", days)
 
             Case BuiltInQueries.EmployeeInRole
                 If Not String.IsNullOrEmpty(params(0)) AndAlso IsNumeric(params(0)) Then trainingRoleId = params(0)
