@@ -134,8 +134,8 @@ Public Class frmReport
         SFD.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.Desktop)
         Me.DialogResult = SFD.ShowDialog()
         If Me.DialogResult = DialogResult.OK Then
-            Dim myPDFExport As New DataDynamics.ActiveReports.Export.Xls.XlsExport
-            myPDFExport.Export(Viewer1.Document, SFD.FileName)
+            Dim myXLSExport As New DataDynamics.ActiveReports.Export.Xls.XlsExport
+            myXLSExport.Export(Viewer1.Document, SFD.FileName)
         End If
         SFD.Dispose()
 
@@ -152,8 +152,8 @@ Public Class frmReport
     Private Sub EmailXLS()
         Dim Name As String = String.Format("{0}_{1}.xls", Language.GetSingleTonInstance().GetDisplayText("000498"), GetTimeStamp())
         Dim Path As String = IO.Path.Combine(IO.Path.GetTempPath(), Name)
-        Dim myPDFExport As New DataDynamics.ActiveReports.Export.Xls.XlsExport
-        myPDFExport.Export(Viewer1.Document, Path)
+        Dim myXLSExport As New DataDynamics.ActiveReports.Export.Xls.XlsExport
+        myXLSExport.Export(Viewer1.Document, Path)
         EmailAttachment(Path, Name)
     End Sub
     ''' <summary>
