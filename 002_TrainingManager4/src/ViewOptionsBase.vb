@@ -14,9 +14,9 @@ Public Class ViewOptionsBase
     Private _initializing As Boolean
     Private _processing As Boolean
     Protected m_enableAutoFilter As Boolean = True
-    Protected rbtnBackupSource As RadioButton = Nothing ' Hanldes Saving Backup code info for Phase 2 > Task 3 > Fogbugz 1114
+    Protected rbtnBackupSource As RadioButton = Nothing ' Hanldes Saving Backup code info
     Protected isMessageDisplayedOnce As Boolean = False
-    Protected chktnSource As CheckBox = Nothing ' Hanldes Saving Backup code info for Phase 2 > Task 3 > Fogbugz 1114
+    Protected chktnSource As CheckBox = Nothing ' Hanldes Saving Backup code info
     Protected btnSource As Button = Nothing
     Protected cmbSource As ComboBox = Nothing
 #End Region
@@ -155,7 +155,6 @@ Public Class ViewOptionsBase
         Next
     End Sub
 
-    ' Phase 2 > Task 3 > Fogbugz 1214
     Public Function GetCheckedOption() As RadioButton
 
         For Each ctrl As Control In Me.Controls()
@@ -203,7 +202,6 @@ Public Class ViewOptionsBase
         Return GetRadioButtonControls
 
     End Function
-    ' end Phase 2 > Task 3 > Fogbugz 1214
 
     Friend Function GetGuidParameter() As Integer
         Return Me.m_guidparameter
