@@ -226,8 +226,8 @@ Public Class MainForm
 
             ' Events are grouped by TrainingEventID, and each group is written to the memo below.
             Dim scheduledTrainingEvents = From row As DataRow In infoData.Tables("TrainingEventsScheduledForYDays").AsEnumerable()
-                    Group row By EmpId = row("TrainingEventID") Into Group
-                    Select EmpId, ExpTrainingForEmp = Group.Count(Function(row) row("TrainingEventID")),
+                    Group row By EventId = row("TrainingEventID") Into Group
+                    Select EventId, RowsForEvent = Group.Count(Function(row) row("TrainingEventID")),
                         TrainingEventName = Group(0)("TrainingEventName"), TrainingName = Group(0)("TrainingName"),
                         TrainingEventActualDate = Group(0)("TrainingEventActualDate"), ScheduledForYDays = Group(0)("ScheduledForYDays")
             ' End : get TrainingEventsScheduledForYDays
