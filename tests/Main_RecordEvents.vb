@@ -1,7 +1,7 @@
 Imports System.IO
 Imports Training_Manager_4
 
-''' <summary>Jobs M39-M44 of issue 4: event attendees, completion and e-mail; attachments.</summary>
+''' <summary>Event attendees, completion and e-mail; attachments.</summary>
 Public Class Main_RecordEvents
     Inherits RecordsTest
 
@@ -19,7 +19,7 @@ Public Class Main_RecordEvents
     End Function
 
     <Fact>
-    Public Sub M39_Attendees_FilterByDays_Add_AddAll_Remove_RemoveAll()
+    Public Sub Attendees_FilterByDays_Add_AddAll_Remove_RemoveAll()
         Dim v = ShowEvents()
         Dim tab = v.TrainingEventEmployeeInfoPanel1
         Press(v.navBtnEmployees)
@@ -47,7 +47,7 @@ Public Class Main_RecordEvents
     End Sub
 
     <Fact>
-    Public Sub M40_RecordEventCompleted_AttendeesQualified()
+    Public Sub RecordEventCompleted_AttendeesQualified()
         Dim v = ShowEvents()
         Press(v.TrainingEventDetailsInfoPanel1.btnEdit, Work(Of frmEditTrainingEvent)(Sub(d)
                                                             d.DateTimePickerQualified.Value = #5/1/2025#
@@ -62,7 +62,7 @@ Public Class Main_RecordEvents
     End Sub
 
     <Fact>
-    Public Sub M41_EmailAttendees_NoServer000267_NoSender000465_Sent_MailProgramGetsDraft()
+    Public Sub EmailAttendees_NoServer000267_NoSender000465_Sent_MailProgramGetsDraft()
         Dim v = ShowEvents()
         D.ExecuteNonQuery("INSERT INTO tblTrainingEventEmployee VALUES (1,1)")
         Using smtp As New Smtp
@@ -95,7 +95,7 @@ Public Class Main_RecordEvents
     End Sub
 
     <Fact>
-    Public Sub M43_AttachmentsListedAgainAfterAFilterWithNoEvents()
+    Public Sub AttachmentsListedAgainAfterAFilterWithNoEvents()
         Rows()
         D.ExecuteNonQuery("INSERT INTO tblAttachments(ViewID,ParentRecordID,FileName,RelativePath) VALUES (3,1,'plan.txt','plan.txt')")
         P.Start()
@@ -108,7 +108,7 @@ Public Class Main_RecordEvents
     End Sub
 
     <Fact>
-    Public Sub M42_M43_M44_AddOpenDeleteAttachment()
+    Public Sub AddOpenDeleteAttachment()
         Dim dir = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "att_" & Guid.NewGuid().ToString("N"))).FullName
         Try
             ' No attachment folder is set, so the default one holds the copies.

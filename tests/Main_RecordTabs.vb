@@ -1,6 +1,6 @@
 Imports Training_Manager_4
 
-''' <summary>Jobs M26-M38 of issue 4: the related-item tabs of employees, trainings and roles.</summary>
+''' <summary>The related-item tabs of employees, trainings and roles.</summary>
 Public Class Main_RecordTabs
     Inherits RecordsTest
 
@@ -40,7 +40,7 @@ Public Class Main_RecordTabs
     End Sub
 
     <Fact>
-    Public Sub M26_M27_AddTrainingFromCatalogue_QuickAdd_000244()
+    Public Sub AddTrainingFromCatalogue_QuickAdd_000244()
         Rows()
         D.ExecuteNonQuery("INSERT INTO tblTraining(TrainingName,ExpiresInDays) VALUES ('Crane',30); UPDATE tblTraining SET ExpiresInDays = 7 WHERE TrainingID = 2")
         P.Start()
@@ -84,7 +84,7 @@ Public Class Main_RecordTabs
     End Function
 
     <Fact>
-    Public Sub M28_EditEmployeeTraining_000083_M29_Remove_000247_000248()
+    Public Sub EditEmployeeTraining_000083_Remove_000247_000248()
         Rows()
         P.Start()
         Dim tab = P.Main.EmployeeView1.EmployeeTrainingInfoPanel1
@@ -112,7 +112,7 @@ Public Class Main_RecordTabs
     End Sub
 
     <Fact>
-    Public Sub M30_M31_EmployeeRoles_AssignUnassign_Remove000246()
+    Public Sub EmployeeRoles_AssignUnassign_Remove000246()
         Rows()
         D.ExecuteNonQuery("INSERT INTO tblTraining(TrainingName) VALUES ('Welding'); INSERT INTO tblRoleTraining VALUES (2,3)")
         P.Start()
@@ -134,7 +134,7 @@ Public Class Main_RecordTabs
     End Sub
 
     <Fact>
-    Public Sub M32_HistoryShownAndDeleted()
+    Public Sub HistoryShownAndDeleted()
         Rows()
         D.ExecuteNonQuery("INSERT INTO tblEmployeeTrainingHistory(EmployeeID,TrainingID,TrainingName,DateQualified) VALUES (1,1,'First Aid',?),(1,1,'First Aid',?),(2,1,'First Aid',?)",
                           DataHelper.GetParameter("a", #1/1/2023#), DataHelper.GetParameter("b", #1/1/2024#), DataHelper.GetParameter("c", #1/1/2024#))
@@ -152,7 +152,7 @@ Public Class Main_RecordTabs
     End Sub
 
     <Fact>
-    Public Sub M33_M34_EmployeesOfTraining_Add_Remove000258_000248()
+    Public Sub EmployeesOfTraining_Add_Remove000258_000248()
         Rows()
         D.ExecuteNonQuery("INSERT INTO tblEmployee(EmployeeName) VALUES ('Cy Moss'),('Dee Park'); UPDATE tblTraining SET ExpiresInDays = 30 WHERE TrainingID = 2")
         P.Start()
@@ -188,7 +188,7 @@ Public Class Main_RecordTabs
     End Sub
 
     <Fact>
-    Public Sub M35_RolesRequiringTraining_AddGivesItToMembers_Remove()
+    Public Sub RolesRequiringTraining_AddGivesItToMembers_Remove()
         Rows()
         D.ExecuteNonQuery("INSERT INTO tblEmployeeRole VALUES (2,2)")
         P.Start()
@@ -211,7 +211,7 @@ Public Class Main_RecordTabs
     End Sub
 
     <Fact>
-    Public Sub M36_M37_M38_RoleEmployeesAndTrainings()
+    Public Sub RoleEmployeesAndTrainings()
         Rows()
         P.Start()
         P.Click("mnuViewRoles")

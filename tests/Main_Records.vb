@@ -1,7 +1,7 @@
 Imports Training_Manager_4
 
 ''' <summary>
-''' Base of the record tests of issue 4: a fresh program (P) on a fresh database. Rows() adds Ann
+''' Base of the record tests: a fresh program (P) on a fresh database. Rows() adds Ann
 ''' (ann@example.org; First Aid and Forklift; role Driver, which requires Forklift), Bob (First Aid),
 ''' trainings First Aid (365 days) and Forklift, roles Driver and Welder, and event Refresher (First
 ''' Aid, Bob booked). Every click goes through Modal.Answer, so no dialog is left open.
@@ -79,12 +79,12 @@ Public MustInherit Class RecordsTest
 
 End Class
 
-''' <summary>Jobs M11-M13 and M19-M25 of issue 4: views, records, checks and the related-items area.</summary>
+''' <summary>Views, records, checks and the related-items area.</summary>
 Public Class Main_Records
     Inherits RecordsTest
 
     <Fact>
-    Public Sub M11_SwitchViewByNavBarAndViewMenu()
+    Public Sub SwitchViewByNavBarAndViewMenu()
         Rows()
         P.Start()
         Press(Item(P.Main.NavBar1, "trainingStackButton"))
@@ -105,7 +105,7 @@ Public Class Main_Records
     End Sub
 
     <Fact>
-    Public Sub M12_SelectRecord_DetailsAndTabsFollow_Navigator()
+    Public Sub SelectRecord_DetailsAndTabsFollow_Navigator()
         Rows()
         D.ExecuteNonQuery("INSERT INTO tblTrainingEvent(TrainingID,TrainingEventName) VALUES (2,'Course')")
         P.Start()
@@ -137,7 +137,7 @@ Public Class Main_Records
     End Sub
 
     <Fact>
-    Public Sub M13_RefreshReloadsList()
+    Public Sub RefreshReloadsList()
         Rows()
         P.Start()
         SelectRow(1)
@@ -154,7 +154,7 @@ Public Class Main_Records
     End Function
 
     <Fact>
-    Public Sub M19_M20_M21_AddEmployeeTrainingRole()
+    Public Sub AddEmployeeTrainingRole()
         P.Start()
         Assert.Empty(P.Click("mnuDeleteEmployee"))
         P.Click("mnuAddEmployee")
@@ -197,7 +197,7 @@ Public Class Main_Records
     End Sub
 
     <Fact>
-    Public Sub M22_AddTrainingEvent_OkNeedsTrainingAndName000114()
+    Public Sub AddTrainingEvent_OkNeedsTrainingAndName000114()
         Rows()
         P.Start()
         P.Click("mnuViewTrainingEvent")
@@ -219,7 +219,7 @@ Public Class Main_Records
     End Sub
 
     <Fact>
-    Public Sub M23_EditTextYesNoNumberDateKeywordAndSave()
+    Public Sub EditTextYesNoNumberDateKeywordAndSave()
         Rows()
         P.Start()
         P.Main.Employee.AddCustomField("Shift", Customization.FieldType.ComboBox)
@@ -249,7 +249,7 @@ Public Class Main_Records
     End Sub
 
     <Fact>
-    Public Sub M20_M23_SortedList_AddedOrEditedRecordStaysCurrent_OnlyItChanges()
+    Public Sub SortedList_AddedOrEditedRecordStaysCurrent_OnlyItChanges()
         D.ExecuteNonQuery("INSERT INTO tblTraining(TrainingName,TrainingNotes,ExpiresInDays) VALUES ('Fire Drill','f',1),('CPR','c',2),('Induction','i',3),('Crane Ticket','t',4)")
         P.Start()
         P.Click("mnuViewTraining")
@@ -268,7 +268,7 @@ Public Class Main_Records
     End Sub
 
     <Fact>
-    Public Sub M24_DeleteAsks000239_NoKeeps_YesDeletesWithItsLinks()
+    Public Sub DeleteAsks000239_NoKeeps_YesDeletesWithItsLinks()
         Rows()
         D.ExecuteNonQuery("INSERT INTO tblEmployee(EmployeeName) VALUES ('Cy Moss'),('Dee Park')")
         P.Start()
@@ -288,7 +288,7 @@ Public Class Main_Records
     End Sub
 
     <Fact>
-    Public Sub M19_M23_Checks_000480_000479_000477_000547_000549_000550()
+    Public Sub Checks_000480_000479_000477_000547_000549_000550()
         Rows()
         P.Start()
         ' Edit › Save Changes while the message is open shows no second one.
@@ -325,7 +325,7 @@ Public Class Main_Records
     End Sub
 
     <Fact>
-    Public Sub M25_CollapseAndExpandRelatedItems()
+    Public Sub CollapseAndExpandRelatedItems()
         P.Start()
         Dim panel = P.Main.EmployeeView1.panelDetails
         Dim selector = P.Main.EmployeeView1.InfoPanelSelector1

@@ -3,7 +3,7 @@ Imports System.Reflection
 Imports Training_Manager_4
 
 ''' <summary>
-''' The main program's start-up jobs M1, M2, M5-M8, M10, M50, M63-M66 and M67 of issue 3.
+''' The main program's start-up jobs.
 ''' </summary>
 Public Class Main_Startup
 
@@ -40,7 +40,7 @@ Public Class Main_Startup
     End Class
 
     <Fact>
-    Public Sub M1_StartShowsSplashAndMainWindowAndReopensLastDatabase_SecondCopyShows481AndExits()
+    Public Sub StartShowsSplashAndMainWindowAndReopensLastDatabase_SecondCopyShows481AndExits()
         Dim seen = New Copy().Run(False)
         Assert.Equal({"frmSplash", "frmMain", "frmActivationRequired"}, seen.Take(3))
         Assert.Contains(seen, Function(s) s.StartsWith("Training Manager 4 - /"))
@@ -59,7 +59,7 @@ Public Class Main_Startup
     End Sub
 
     <Fact>
-    Public Sub M2_FreshInstallGoesOnWithItsTrialDays_PastTheTrialCloses()
+    Public Sub FreshInstallGoesOnWithItsTrialDays_PastTheTrialCloses()
         Using p As New MainProgram
             p.Start()
             Assert.Contains("14 days remaining", p.Seen.Single())
@@ -95,7 +95,7 @@ Public Class Main_Startup
     End Sub
 
     <Fact>
-    Public Sub M5_M6_NoDatabaseDialogCreatesNewDatabase()
+    Public Sub NoDatabaseDialogCreatesNewDatabase()
         Dim created = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".mdb")
         Using p As New MainProgram
             p.S.DatabasePath = ""
@@ -110,7 +110,7 @@ Public Class Main_Startup
     End Sub
 
     <Fact>
-    Public Sub M5_M7_NoDatabaseDialogOpensDatabase_FiveViewsFill()
+    Public Sub NoDatabaseDialogOpensDatabase_FiveViewsFill()
         Using p As New MainProgram
             p.Sql(Rows)
             p.S.DatabasePath = ""
@@ -122,7 +122,7 @@ Public Class Main_Startup
     End Sub
 
     <Fact>
-    Public Sub M7_MissingFileGives440_NonDatabaseCannotConnect_OldFormatOffersUpgrade442()
+    Public Sub MissingFileGives440_NonDatabaseCannotConnect_OldFormatOffersUpgrade442()
         Using p As New MainProgram
             Dim missing = p.Db & ".gone", text = p.Db & ".txt", old = p.Db & ".old.mdb"
             File.WriteAllText(text, "not a database")
@@ -143,7 +143,7 @@ Public Class Main_Startup
     End Sub
 
     <Fact>
-    Public Sub M8_CloseDatabaseEmptiesWindow()
+    Public Sub CloseDatabaseEmptiesWindow()
         Using p As New MainProgram
             p.Start()
             p.Click("mnuCloseDatabase")
@@ -155,7 +155,7 @@ Public Class Main_Startup
     End Sub
 
     <Fact>
-    Public Sub M10_ExitRemembersSizeStateAndDatabase_M50_ResetWindowSize()
+    Public Sub ExitRemembersSizeStateAndDatabase_ResetWindowSize()
         Using p As New MainProgram
             p.Start()
             p.Main.Size = New Drawing.Size(900, 600)
@@ -202,7 +202,7 @@ Public Class Main_Startup
     End Function
 
     <Fact>
-    Public Sub M63_HelpContentsOpensManual_WithoutItSaysNotFound_M64_PanelHelpPassesItsPage_M65_WebPagesOpen()
+    Public Sub HelpContentsOpensManual_WithoutItSaysNotFound_PanelHelpPassesItsPage_WebPagesOpen()
         Dim manual = Path.Combine(MainProgram.Bin, "manual.chm")
         Using p As New MainProgram
             p.Sql(Rows)
@@ -229,7 +229,7 @@ Public Class Main_Startup
     End Sub
 
     <Fact>
-    Public Sub M66_AboutShowsVersionActivationAndDatabase_VersionLogAndEasterEgg()
+    Public Sub AboutShowsVersionActivationAndDatabase_VersionLogAndEasterEgg()
         Using p As New MainProgram
             p.Start()
             Dim egg As Boolean, folder As String = Nothing
@@ -260,7 +260,7 @@ Public Class Main_Startup
     End Sub
 
     <Fact>
-    Public Sub M67_EditMenuOnDetailsTextBoxAndComboBox()
+    Public Sub EditMenuOnDetailsTextBoxAndComboBox()
         Using p As New MainProgram
             p.Sql(Rows)
             p.Start()

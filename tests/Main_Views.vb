@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports Training_Manager_4
 
 ''' <summary>
-''' Base of the view tests of issue 5: RecordsTest plus Raise (a control's own On... event method, as a
+''' Base of the view tests: RecordsTest plus Raise (a control's own On... event method, as a
 ''' mouse or key does), the list's values of a column, and the view heading.
 ''' </summary>
 Public MustInherit Class ViewsTest
@@ -35,7 +35,7 @@ Public MustInherit Class ViewsTest
 
 End Class
 
-''' <summary>Jobs M14-M18 of issue 5: built-in filters and saved custom queries, and the custom-query field types.</summary>
+''' <summary>Built-in filters and saved custom queries, and the custom-query field types.</summary>
 Public Class Main_Views
     Inherits ViewsTest
 
@@ -48,7 +48,7 @@ Public Class Main_Views
     End Sub
 
     <Fact>
-    Public Sub M14_BuiltInFilters_EachView()
+    Public Sub BuiltInFilters_EachView()
         Data()
         P.Start()
         Dim nb = P.Main.NavBar1
@@ -157,7 +157,7 @@ Public Class Main_Views
     End Sub
 
     <Fact>
-    Public Sub M15_FilterWithSavedCustomQuery_CombinedWithBuiltIn()
+    Public Sub FilterWithSavedCustomQuery_CombinedWithBuiltIn()
         Data()
         SavedQuery()
         P.Start()
@@ -175,7 +175,7 @@ Public Class Main_Views
     End Sub
 
     <Fact>
-    Public Sub M16_DefineQuery_468NoCondition_467Duplicate()
+    Public Sub DefineQuery_468NoCondition_467Duplicate()
         Data()
         P.Start()
         Dim e = P.Main.NavBar1.ViewOptionsEmployee1
@@ -200,7 +200,7 @@ Public Class Main_Views
     End Sub
 
     <Fact>
-    Public Sub M17_EditQuery()
+    Public Sub EditQuery()
         Data()
         SavedQuery()
         P.Start()
@@ -220,7 +220,7 @@ Public Class Main_Views
     End Sub
 
     <Fact>
-    Public Sub M18_DeleteQuery_428()
+    Public Sub DeleteQuery_428()
         Data()
         SavedQuery()
         P.Start()

@@ -1,6 +1,6 @@
 Imports Training_Manager_4
 
-''' <summary>Jobs M45-M49 of issue 5: the list's columns.</summary>
+''' <summary>The list's columns.</summary>
 Public Class Main_ViewsColumns
     Inherits ViewsTest
 
@@ -28,7 +28,7 @@ Public Class Main_ViewsColumns
     End Function
 
     <Fact>
-    Public Sub M45_HideColumn_NotTheLast_243_251()
+    Public Sub HideColumn_NotTheLast_243_251()
         Rows()
         P.Start()
         Assert.Empty(HideColumn("EmployeeNotes"))
@@ -49,7 +49,7 @@ Public Class Main_ViewsColumns
     End Sub
 
     <Fact>
-    Public Sub M46_ResizeAndReorderByDragging_Kept()
+    Public Sub ResizeAndReorderByDragging_Kept()
         Rows()
         D.ExecuteNonQuery("UPDATE tblColumns SET DisplayIndex=1-DisplayIndex WHERE ViewID=0 AND DisplayIndex<2")
         P.Start()
@@ -66,7 +66,7 @@ Public Class Main_ViewsColumns
     End Sub
 
     <Fact>
-    Public Sub M47_ResetWidths()
+    Public Sub ResetWidths()
         Rows()
         P.Start()
         D.ExecuteNonQuery("UPDATE tblColumns SET Visible=0 WHERE ViewID=0 AND ColumnName='InActive'")
@@ -78,7 +78,7 @@ Public Class Main_ViewsColumns
     End Sub
 
     <Fact>
-    Public Sub M48_ResetOrder()
+    Public Sub ResetOrder()
         Rows()
         D.ExecuteNonQuery("UPDATE tblColumns SET DisplayIndex=3-DefaultDisplayIndex WHERE ViewID=0")
         P.Start()
@@ -90,7 +90,7 @@ Public Class Main_ViewsColumns
     End Sub
 
     <Fact>
-    Public Sub M49_ConfigureColumns_UpDownWidthVisible_ResetAll331_LastVisible332()
+    Public Sub ConfigureColumns_UpDownWidthVisible_ResetAll331_LastVisible332()
         Rows()
         P.Start()
         Dim movedWidth As String = Nothing

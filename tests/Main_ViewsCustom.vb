@@ -3,7 +3,7 @@ Imports System.IO
 Imports System.Reflection
 Imports Training_Manager_4
 
-''' <summary>Jobs M51-M56 of issue 5: custom fields, their keywords, options and the report logo.</summary>
+''' <summary>Custom fields, their keywords, options and the report logo.</summary>
 Public Class Main_ViewsCustom
     Inherits ViewsTest
 
@@ -38,7 +38,7 @@ Public Class Main_ViewsCustom
     End Function
 
     <Fact>
-    Public Sub M51_M52_CustomizeView_AddColumnOfEachType_LabelChecks()
+    Public Sub CustomizeView_AddColumnOfEachType_LabelChecks()
         Rows()
         P.Start()
         Dim listed As String() = Nothing
@@ -107,7 +107,7 @@ Public Class Main_ViewsCustom
     End Sub
 
     <Fact>
-    Public Sub M53_RemoveAndRelabelCustomColumn()
+    Public Sub RemoveAndRelabelCustomColumn()
         Rows()
         Fields("Badge", Customization.FieldType.Text, "Locker", Customization.FieldType.Numeric)
         P.Start()
@@ -134,7 +134,7 @@ Public Class Main_ViewsCustom
     End Sub
 
     <Fact>
-    Public Sub M54_Keywords_AddModifyDelete513_Duplicate462()
+    Public Sub Keywords_AddModifyDelete513_Duplicate462()
         Rows()
         Fields("Shift", Customization.FieldType.ComboBox)
         P.Start()
@@ -175,7 +175,7 @@ Public Class Main_ViewsCustom
     End Function
 
     <Fact>
-    Public Sub M55_Options_FoldersSmtpSender444Tooltips_Kept()
+    Public Sub Options_FoldersSmtpSender444Tooltips_Kept()
         Dim home = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
         Dim att = Directory.CreateDirectory(Path.Combine(home, "att" & Guid.NewGuid().ToString("N"))).FullName
         Dim rep = Directory.CreateDirectory(Path.Combine(home, "rep" & Guid.NewGuid().ToString("N"))).FullName
@@ -208,7 +208,7 @@ Public Class Main_ViewsCustom
     End Sub
 
     <Fact>
-    Public Sub M56_SetAndClearReportLogo()
+    Public Sub SetAndClearReportLogo()
         Dim image = Path.Combine(Path.GetTempPath(), "logo" & Guid.NewGuid().ToString("N") & ".png")
         Using b As New Bitmap(400, 100)
             b.Save(image, Imaging.ImageFormat.Png)

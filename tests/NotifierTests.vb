@@ -4,7 +4,7 @@ Imports NotifyTrainingManager
 Imports Res = NotifyTrainingManager.My.Resources.Resources
 
 ''' <summary>
-''' The tray notifier's jobs N1-N9, each run from the program's start. Every test begins with the
+''' The tray notifier's jobs, each run from the program's start. Every test begins with the
 ''' default settings and a current-format database holding one expired training (Ann), one
 ''' expiring in 5 days (Bob) and a training event in 2 days.
 ''' </summary>
@@ -76,7 +76,7 @@ Public Class NotifierTests
     End Function
 
     <Fact>
-    Public Sub N1_StartShowsTrayIconAndMenu_SecondCopyExitsAtOnce()
+    Public Sub StartShowsTrayIconAndMenu_SecondCopyExitsAtOnce()
         Dim icon As Boolean, menu As String = Nothing, secondExited As Boolean
         RunMain({}, Sub(f)
                         icon = f.niNotification.Visible AndAlso f.niNotification.Icon IsNot Nothing
@@ -92,7 +92,7 @@ Public Class NotifierTests
     End Sub
 
     <Fact>
-    Public Sub N2_AutoStartupExitsWhenRunAtStartUpIsOff_RunsOtherwise()
+    Public Sub AutoStartupExitsWhenRunAtStartUpIsOff_RunsOtherwise()
         S.RunOnOSStartUp = False
         Assert.Null(RunMain({"AutoStartup"}))
         S.RunOnOSStartUp = True
@@ -100,7 +100,7 @@ Public Class NotifierTests
     End Sub
 
     <Fact>
-    Public Sub N3_TimerCheckWritesMemo()
+    Public Sub TimerCheckWritesMemo()
         Dim f = Start()
         MainProgram.Sqlite(Db, "INSERT INTO tblTrainingEvent(TrainingID,TrainingEventName,TrainingEventDate,TrainingEventActualDate) VALUES " &
             "(2,'Yard drill',julianday('now','localtime','start of day','+4 days'),julianday('now','localtime','start of day','+4 days'));")
@@ -115,7 +115,7 @@ Public Class NotifierTests
     End Sub
 
     <Fact>
-    Public Sub N4_CheckNowWritesMemoAndShowsPopup_RefreshesOpenOne()
+    Public Sub CheckNowWritesMemoAndShowsPopup_RefreshesOpenOne()
         Dim f = Start()
         f.CheckNowToolStripMenuItem.PerformClick()
         Dim shown = Application.OpenForms.OfType(Of CustomToolTip).SingleOrDefault()
@@ -130,7 +130,7 @@ Public Class NotifierTests
     End Sub
 
     <Fact>
-    Public Sub N5_TrayClickShowsPopupWithLastMemo()
+    Public Sub TrayClickShowsPopupWithLastMemo()
         Dim f = Start()
         MainProgram.Sqlite(Db, "DELETE FROM tblEmployeeTraining;")
         f.GetType().GetMethod("niNotification_MouseClick", BindingFlags.Instance Or BindingFlags.NonPublic).
@@ -142,7 +142,7 @@ Public Class NotifierTests
     End Sub
 
     <Fact>
-    Public Sub N6_DisableAndEnableChangeSettingMenuAndIconAndLast()
+    Public Sub DisableAndEnableChangeSettingMenuAndIconAndLast()
         ' The three tray icons are told apart by their plain colour.
         Assert.Equal(3, {Res.TM4_tray, Res.TM4_tray_notification, Res.TM4_tray_refresh}.Where(Function(i) i.Width = 16 AndAlso i.Height = 16).Select(Function(i) i.ToBitmap().GetPixel(8, 8)).Distinct().Count())
         Dim f = Start()
@@ -161,7 +161,7 @@ Public Class NotifierTests
     End Sub
 
     <Fact>
-    Public Sub N7_OptionsSaveSettingsClearMemoAndRunCheck()
+    Public Sub OptionsSaveSettingsClearMemoAndRunCheck()
         Dim f = Start()
         Dim texts = Modal.Answer(AddressOf f.OptionsToolStripMenuItem.PerformClick,
             New Action(Of Form)(Sub(o)
@@ -181,7 +181,7 @@ Public Class NotifierTests
     End Sub
 
     <Fact>
-    Public Sub N8_LaunchStartsMainProgramBesideNotifier()
+    Public Sub LaunchStartsMainProgramBesideNotifier()
         Dim f = Start()
         Dim main = Path.Combine(Bin, "TrainingManager4.exe")
         Dim before = Process.GetProcesses().Select(Function(p) p.Id).ToList()
@@ -205,7 +205,7 @@ Public Class NotifierTests
     End Function
 
     <Fact>
-    Public Sub N9_ExitEndsTheNotifier()
+    Public Sub ExitEndsTheNotifier()
         ' The tray icon is gone before the program exits (Mono's finalizer of a live one crashes it).
         Dim iconGone As Boolean
         Dim f = RunMain({}, Sub(m) AddHandler m.FormClosing, Sub() iconGone = m.niNotification.Icon Is Nothing)

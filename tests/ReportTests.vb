@@ -4,7 +4,7 @@ Imports System.Text.RegularExpressions
 Imports Training_Manager_4
 
 ''' <summary>
-''' Reports, exports and activation of the main program (issue 6: M57-M62, M3, M4), each run from
+''' Reports, exports and activation of the main program, each run from
 ''' the program's start through its menus and buttons. Rows: Ann (First Aid expired, Forklift
 ''' non-expiring, role Driver), Bob (First Aid valid, booked on the Spring refresher), role Welder
 ''' and event Autumn course with nobody.
@@ -119,7 +119,7 @@ Public Class ReportTests
     End Function
 
     <Fact>
-    Public Sub M57_PreviewList_EachView_ColumnsInGridOrder_RowsInGridSort_Empty000437()
+    Public Sub PreviewList_EachView_ColumnsInGridOrder_RowsInGridSort_Empty000437()
         P.Start()
         Assert.Contains(Text("000437"), P.Click("mnuPreviewList", DialogResult.OK).Single())
         AddRows()
@@ -134,7 +134,7 @@ Public Class ReportTests
     End Sub
 
     <Fact>
-    Public Sub M58_DetailsOfCurrentAndAllRecords_FourCategories_SubreportsSortOrientationHide()
+    Public Sub DetailsOfCurrentAndAllRecords_FourCategories_SubreportsSortOrientationHide()
         AddRows()
         P.Start()
         Show("mnuViewEmployees")
@@ -181,7 +181,7 @@ Public Class ReportTests
     ''' <summary>Portrait takes 4 subreport columns (000532), landscape 6 (000533); going back to portrait
     ''' unticks the 5th and 6th and the sort list follows.</summary>
     <Fact>
-    Public Sub M58_TooManySubreportColumns_000532_000533_BackToPortraitKeepsFour()
+    Public Sub TooManySubreportColumns_000532_000533_BackToPortraitKeepsFour()
         AddRows()
         P.Start()
         P.Main.Training.AddCustomField("Cost", Customization.FieldType.Text)
@@ -212,7 +212,7 @@ Public Class ReportTests
     ''' <summary>Field lists: Up on the first field wraps it to the end, an unticked field is left out, a
     ''' moved field keeps its tick; the report follows the lists' order.</summary>
     <Fact>
-    Public Sub M58_FieldOrder_MovesWrapKeepTicks_UntickedLeftOut()
+    Public Sub FieldOrder_MovesWrapKeepTicks_UntickedLeftOut()
         AddRows()
         P.Start()
         Show("mnuViewEmployees")
@@ -230,7 +230,7 @@ Public Class ReportTests
     End Sub
 
     <Fact>
-    Public Sub M59_ExpirationReport_CurrentListAndAll_CountsPerTraining_Empty000437()
+    Public Sub ExpirationReport_CurrentListAndAll_CountsPerTraining_Empty000437()
         P.Start()
         Show("mnuViewStatus")
         Assert.Contains(Text("000437"), P.Click("mnuPreviewTrainingExpirationAll", DialogResult.OK).Single())
@@ -249,7 +249,7 @@ Public Class ReportTests
     End Sub
 
     <Fact>
-    Public Sub M60_ExportList_EachView_ColumnsInGridOrder_Empty000241()
+    Public Sub ExportList_EachView_ColumnsInGridOrder_Empty000241()
         P.Start()
         Dim file = Path.Combine(Dir, "list.xls")
         Assert.Contains(Text("000241"), Modal.Answer(Sub() Button("btnExportList").PerformClick(), file, DialogResult.OK)(1))
@@ -270,7 +270,7 @@ Public Class ReportTests
     End Sub
 
     <Fact>
-    Public Sub M61_ExportPreviewedReport_ToPdfAndExcel()
+    Public Sub ExportPreviewedReport_ToPdfAndExcel()
         AddRows()
         P.Start()
         Show("mnuViewEmployees")
@@ -286,7 +286,7 @@ Public Class ReportTests
     End Sub
 
     <Fact>
-    Public Sub M62_EmailPreviewedReport_ThroughSmtpServer()
+    Public Sub EmailPreviewedReport_ThroughSmtpServer()
         AddRows()
         Using server As New Smtp
             P.S.SMTPServer = server.Host
@@ -324,7 +324,7 @@ Public Class ReportTests
     End Sub
 
     <Fact>
-    Public Sub M3_ActivateOnline_Refused000439_StaysInTrial()
+    Public Sub ActivateOnline_Refused000439_StaysInTrial()
         P.Start()
         Dim seen As New List(Of Object)
         Dim activate As Action(Of Form) = Sub(f)
@@ -346,7 +346,7 @@ Public Class ReportTests
     End Sub
 
     <Fact>
-    Public Sub M4_ActivateByPhone_WrongCode000439()
+    Public Sub ActivateByPhone_WrongCode000439()
         P.Start()
         Dim seen As New List(Of String)
         Dim byPhone As Action(Of Form) = Sub(f)

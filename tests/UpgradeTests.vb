@@ -2,7 +2,7 @@ Imports System.IO
 Imports Training_Manager_4
 
 ''' <summary>
-''' Upgrading old-format databases (M9, issue 7), run from the program's start: Tools > Upgrade Old
+''' Upgrading old-format databases, run from the program's start: Tools > Upgrade Old
 ''' Database, or opening an old file and accepting 000442. The TM3 source is the program's empty TM3
 ''' template with the rows below; the TM2 source is made whole from the SQL below.
 ''' </summary>
@@ -84,7 +84,7 @@ Public Class UpgradeTests
     End Sub
 
     <Fact>
-    Public Sub M9_Tm3_ToolsUpgrade_CopiesAllAndOpensInFiveViews()
+    Public Sub Tm3_ToolsUpgrade_CopiesAllAndOpensInFiveViews()
         MakeTm3()
         Dim before = File.ReadAllBytes(Old), steps As New List(Of Boolean)
         Dim seen = ToolsUpgrade(steps)
@@ -105,7 +105,7 @@ Public Class UpgradeTests
     End Sub
 
     <Fact>
-    Public Sub M9_Tm2_OpenAndAccept000442_CopiesRecordsKeywordsAndExtraFields()
+    Public Sub Tm2_OpenAndAccept000442_CopiesRecordsKeywordsAndExtraFields()
         MainProgram.Sqlite(Old, Tm2 & Tm2Config)
         Dim steps As New List(Of Boolean)
         P.Start()
@@ -127,7 +127,7 @@ Public Class UpgradeTests
     End Sub
 
     <Fact>
-    Public Sub M9_Checks_UpgradeWaitsForBothNames_CurrentSourceGives463()
+    Public Sub Checks_UpgradeWaitsForBothNames_CurrentSourceGives463()
         Dim steps As New List(Of Boolean)
         P.Start()
         Dim seen = Click(P.Main.mnuUpgradeDatabase, Dialog(True, steps), P.Db, [New], DialogResult.OK)
@@ -138,7 +138,7 @@ Public Class UpgradeTests
     End Sub
 
     <Fact>
-    Public Sub M9_Checks_UnreadableTm2ConfigurationGives454_DialogStaysOpen()
+    Public Sub Checks_UnreadableTm2ConfigurationGives454_DialogStaysOpen()
         MainProgram.Sqlite(Old, Tm2)
         Dim steps As New List(Of Boolean)
         Dim seen = ToolsUpgrade(steps)
@@ -150,7 +150,7 @@ Public Class UpgradeTests
 
     ' CreateDB.CreateDatabase throws rather than return False, so its error is shown in place of 000407.
     <Fact>
-    Public Sub M9_Checks_FailedCreationIsShown_DialogStaysOpen()
+    Public Sub Checks_FailedCreationIsShown_DialogStaysOpen()
         MainProgram.Sqlite(Old, Tm2 & Tm2Config)
         Dim steps As New List(Of Boolean)
         Dim seen = ToolsUpgrade(steps, Sub() Directory.Delete(Path.GetDirectoryName([New])))
