@@ -127,16 +127,13 @@ Public Class EmployeeView
                 ' The export uses the grid's current sort column and direction. An unsorted grid
                 ' passes an empty column name.
                 ds = GetViewDataSource(GetSortColumn, gridViewEmployees.SortOrder)
-                ' Each early exit after this point must re-enable the main form and reset the
-                ' status and cursor, as this branch does.
+                ' Every exit after this point, this early one too, re-enables the main form and
+                ' resets the status and cursor in the Finally below.
                 If IsNothing(ds) OrElse ds.Tables.Count = 0 OrElse _
                         ds.Tables(0).Rows.Count = 0 Then
                     msg = String.Empty
                     msg = Language.GetSingleTonInstance.GetDisplayText("000241")
                     MsgBox(msg, MsgBoxStyle.Information)
-                    frmMain.Enabled = True
-                    frmMain.StatusLabel.Text = Language.GetSingleTonInstance.GetDisplayText("000484")
-                    frmMain.Cursor = Cursors.Default
                     Exit Sub
                 End If
                 'Add a table name

@@ -60,8 +60,8 @@ Public Class RoleView
         saveFileDialog.FileName = "RoleList.xls"
         Dim result As DialogResult = saveFileDialog.ShowDialog()
         If result <> Windows.Forms.DialogResult.OK Then Exit Sub
-        ' The main form stays disabled until the export ends. Every exit path below must re-enable
-        ' it and reset the cursor.
+        ' The main form stays disabled until the export ends. The Finally below re-enables it and
+        ' resets the cursor on every exit path.
         frmMain.Enabled = False
         Try
         Dim strstatus As String = String.Empty
@@ -79,10 +79,6 @@ Public Class RoleView
             strmsg = String.Empty
             strmsg = Language.GetSingleTonInstance().GetDisplayText("000241")
             MsgBox(strmsg, MsgBoxStyle.Information)
-
-            frmMain.Enabled = True
-            frmMain.StatusLabel.Text = Language.GetSingleTonInstance().GetDisplayText("000484")
-            frmMain.Cursor = Cursors.Default
             Exit Sub
         End If
         ' Renamed to match the "Role" name passed to the export call.

@@ -72,8 +72,8 @@ Public Class StatusView
             Exit Sub
         End If
 
-        ' Every exit after this point must re-enable the main form and reset its cursor and status
-        ' text, as the empty-data branch does.
+        ' Every exit after this point re-enables the main form and resets its cursor and status
+        ' text in the Finally below.
         frmMain.Enabled = False
         Try
 
@@ -91,9 +91,6 @@ Public Class StatusView
             Msg = String.Empty
             Msg = Language.GetSingleTonInstance.GetDisplayText("000241")
             MsgBox(Msg, MsgBoxStyle.Information)
-            frmMain.Enabled = True
-            frmMain.StatusLabel.Text = Language.GetSingleTonInstance.GetDisplayText("000484") '"Done..."
-            frmMain.Cursor = Cursors.Default
             Exit Sub
         End If
 

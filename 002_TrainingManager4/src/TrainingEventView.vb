@@ -68,15 +68,12 @@ Public Class TrainingEventView
         ' The export uses the grid's current sort column and order, so spreadsheet rows follow the
         ' on-screen sort.
         dsDataSource = GetViewDataSource(GetSortColumn(), gridViewTrainingEvent.SortOrder)
-        ' When there is no data, every UI change made above is undone here because the early
-        ' return skips the restore at the end.
+        ' When there is no data, the early return still runs the Finally below, which undoes
+        ' every UI change made above.
         If IsNothing(dsDataSource) OrElse dsDataSource.Tables.Count = 0 OrElse dsDataSource.Tables(0).Rows.Count = 0 Then
             statusMessage = String.Empty
             statusMessage = Language.GetSingleTonInstance().GetDisplayText("000241")
             MsgBox(statusMessage, MsgBoxStyle.Information)
-            frmMain.Enabled = True
-            frmMain.StatusLabel.Text = Language.GetSingleTonInstance().GetDisplayText("000484")
-            frmMain.Cursor = Cursors.Default
             Return
 
         End If

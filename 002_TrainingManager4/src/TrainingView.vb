@@ -95,8 +95,8 @@ Public Class TrainingView
             Return
         End If
 
-        ' The main window stays disabled until the export ends. Every exit path below must
-        ' re-enable it and reset the cursor and status text.
+        ' The main window stays disabled until the export ends. The Finally below re-enables it
+        ' and resets the cursor and status text on every exit path.
         frmMain.Enabled = False '[Enable/Disable before starting long operation]
         Try
         Dim errormsg As String = String.Empty
@@ -115,10 +115,6 @@ Public Class TrainingView
             errormsg = String.Empty
             errormsg = Language.GetSingleTonInstance.GetDisplayText("000241")
             MsgBox(errormsg, MsgBoxStyle.Information + MsgBoxStyle.OkOnly)
-            ' This early exit must undo the same three settings as the normal end.
-            frmMain.Enabled = True '[Enable/Disable before starting long operation]
-            frmMain.StatusLabel.Text = Language.GetSingleTonInstance().GetDisplayText("000484")
-            frmMain.Cursor = Cursors.Default
             Exit Sub
         End If
 
