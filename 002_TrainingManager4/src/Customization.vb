@@ -624,11 +624,6 @@ Public Class Customization
     Friend Shared Sub LoadCustomLayout(layoutPanel As TableLayoutPanel, viewData As ViewDataBase, bs As System.Windows.Forms.BindingSource)
         With layoutPanel
             .Padding = New System.Windows.Forms.Padding(5, 10, 0, 0)
-            For i As Integer = .Controls.Count - 1 To 0 Step -1
-                Dim oldCtrl As Control = .Controls(i)
-                oldCtrl.DataBindings.Clear()
-                oldCtrl.Dispose()
-            Next
             .Controls.Clear()
             .RowStyles.Clear()
             .RowCount = 0
