@@ -7,7 +7,6 @@ Public Class frmAddTrainingEmployees
     Private _tblEmployeesWithoutTraining As DataTable
     Private _trainingExpirationDays As Integer
     Private _trainingName As String
-    Private _saveFailed As Boolean
 
     Friend Sub LoadDialog(ByVal trainingID As Integer)
         _trainingID = trainingID
@@ -111,18 +110,19 @@ Public Class frmAddTrainingEmployees
 
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
-        SaveChanges()
-        If _saveFailed Then Return
+        If Not SaveChanges() Then Return
         Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub
 
-    Private Sub SaveChanges()
+    ''' <summary>
+    ''' Returns False when adding the training failed for a ticked employee.
+    ''' </summary>
+    Private Function SaveChanges() As Boolean
         'for each of the items (rows) checked, insert EmployeeTraining  
         'record into the database/dataset/bindingSourceEmployeeTraining 
         Dim updateNotes As String
         Dim savedIndices As New List(Of Integer)
-        _saveFailed = False
         Try
             ' CheckedIndices are list indices, which match row indices in
             ' _tblEmployeesWithoutTraining.
@@ -157,16 +157,15 @@ Public Class frmAddTrainingEmployees
                 savedIndices.Add(itemIndex)
             Next itemIndex
         Catch ex As Exception
-            _saveFailed = True
             MsgBox(ex.Message)
-        End Try
-        If _saveFailed Then
             ' Saved employees are unticked so that pressing OK again only adds the rest.
             For Each savedIndex As Integer In savedIndices
                 CheckedListBoxEmployees.SetItemChecked(savedIndex, False)
             Next
-        End If
-    End Sub
+            Return False
+        End Try
+        Return True
+    End Function
 
     Private Sub DbDateTimePickerDateQualified_ValueChanged(ByVal sender As Object, _
                         ByVal e As System.EventArgs) Handles DbDateTimePickerDateQualified.ValueChanged
