@@ -135,6 +135,8 @@ Public Class Main_Startup
                 Assert.Contains("Unable to Connect using the provided connection string.", p.Click("mnuOpenDatabase", text, DialogResult.OK)(1))
                 Assert.Contains(old & " was created by an older version of Training Manager.", p.Click("mnuOpenDatabase", old, DialogResult.No)(1))
                 Assert.False(p.Main.PanelMain.Visible)
+                Assert.False(p.Main.pbLoading.Visible)
+                Assert.False(p.Item("mnuConfigureColumns").Available)
             Finally
                 File.Delete(text)
                 File.Delete(old)
