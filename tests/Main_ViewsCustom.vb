@@ -104,6 +104,14 @@ Public Class Main_ViewsCustom
         Assert.Equal(names, D.ExecuteDataset("SELECT * FROM tblTraining").Tables(0).Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName).Reverse().Take(4).Reverse())
         Assert.Equal(labels, names.Select(Function(n) P.View.GetGridView().Columns(n).HeaderText))
         Assert.Equal("4", Q("SELECT COUNT(*) FROM tblColumns WHERE ViewID=4 AND ColumnName IN ('" & String.Join("','", names) & "')"))
+        ' Another display language gets the same cleaned, unique name.
+        P.S("ResourceFile") = "de-DE"
+        Dim addOne As Action(Of Form) = Sub(f)
+                                            CType(f, frmCustomization).btnAdd.PerformClick()
+                                            CType(f, frmCustomization).btnOK.PerformClick()
+                                        End Sub
+        P.Click("mnuCustomize", addOne, NewColumn("2nd Shift", Function(x) x.optionText))
+        Assert.Equal("pre2ndShift11", D.ExecuteDataset("SELECT * FROM tblTraining").Tables(0).Columns.Cast(Of DataColumn).Last().ColumnName)
     End Sub
 
     <Fact>

@@ -264,8 +264,8 @@ Public Class Customization
 
 
     ''' <summary>
-    ''' This is the same cleaning as GetValidColumnName, but with no language check and no
-    ''' reserved-name check. Uniqueness is tested against tblFields names.
+    ''' This is the same cleaning as GetValidColumnName, but with no reserved-name check.
+    ''' Uniqueness is tested against tblFields names.
     ''' </summary>
     Private Function GetValidColumnNameForDBUpgrade(viewID As ViewDataBase.ViewTypes, columnName As String) As String
         ' The column name cannot have spaces or special characters and must be less than 64 characters
@@ -309,36 +309,34 @@ Public Class Customization
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Function GetValidColumnName(viewID As ViewDataBase.ViewTypes, columnName As String) As String
-        If Language.GetSingleTonInstance.CurrentResourceLanguage = "en-US" Then
-            ' The column name cannot have spaces or special characters and must be less than 64 characters
-            Dim sb As New StringBuilder
-            For i As Integer = 0 To columnName.Length - 1
-                Dim character As String = columnName.Substring(i, 1)
-                ' this will remove any invalid characters from the string. valid chars are 0 - 9, and a - Z
-                If (Asc(character.ToUpper) >= 65 And Asc(character.ToUpper) <= 90) OrElse ("0123456789".IndexOf(character) > -1) Then
-                    ' this is a valid character, so add it
-                    sb.Append(character)
-                End If
-
-            Next
-
-            columnName = sb.ToString
-            ' make sure the name does not start with a number (cannot be a number)
-            If columnName.Length > 0 AndAlso IsNumeric(columnName.Substring(0, 1)) Then
-                columnName = String.Format("pre{0}", columnName)
+        ' The column name cannot have spaces or special characters and must be less than 64 characters
+        Dim sb As New StringBuilder
+        For i As Integer = 0 To columnName.Length - 1
+            Dim character As String = columnName.Substring(i, 1)
+            ' this will remove any invalid characters from the string. valid chars are 0 - 9, and a - Z
+            If (Asc(character.ToUpper) >= 65 And Asc(character.ToUpper) <= 90) OrElse ("0123456789".IndexOf(character) > -1) Then
+                ' this is a valid character, so add it
+                sb.Append(character)
             End If
 
-            If String.IsNullOrEmpty(columnName) Then
-                ' If column name is null or empty set it to a default value
-                columnName = "TM3Column"
-            End If
+        Next
 
-            ' Check to make sure the column name does not already exist
-            While (ColumnNameExists(columnName) Or ColumnNameIsInvalid(columnName))
-                ' it exists, so add 1 to the end
-                columnName = String.Format("{0}1", columnName)
-            End While
+        columnName = sb.ToString
+        ' make sure the name does not start with a number (cannot be a number)
+        If columnName.Length > 0 AndAlso IsNumeric(columnName.Substring(0, 1)) Then
+            columnName = String.Format("pre{0}", columnName)
         End If
+
+        If String.IsNullOrEmpty(columnName) Then
+            ' If column name is null or empty set it to a default value
+            columnName = "TM3Column"
+        End If
+
+        ' Check to make sure the column name does not already exist
+        While (ColumnNameExists(columnName) Or ColumnNameIsInvalid(columnName))
+            ' it exists, so add 1 to the end
+            columnName = String.Format("{0}1", columnName)
+        End While
         Return columnName
     End Function
 
