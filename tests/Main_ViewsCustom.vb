@@ -223,23 +223,34 @@ Public Class Main_ViewsCustom
         End Using
         Dim logo = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "TrainingManager4", "Logos", Path.GetFileName(image))
         P.Start()
-        Dim afterBrowse As String = Nothing
+        Dim afterBrowse As New List(Of String)
         Dim work As Action(Of Form) = Sub(f)
                                           Dim o = CType(f, frmOptions)
                                           o.btnBrowseLogoPath.PerformClick()
-                                          afterBrowse = o.txtLogoPath.Text & "|" & P.S.LogoPath & "|" & File.Exists(logo)
+                                          Dim state = o.txtLogoPath.Text & "|" & P.S.LogoPath & "|" & File.Exists(logo)
                                           If File.Exists(logo) Then
                                               Using b As New Bitmap(logo)
-                                                  afterBrowse &= "|" & b.Size.ToString()
+                                                  state &= "|" & b.Size.ToString()
                                               End Using
                                           End If
-                                          o.btnClearLogoPath.PerformClick()
+                                          afterBrowse.Add(state)
                                           o.btnCancel.PerformClick()
                                       End Sub
-        Dim seen = P.Click("mnuOptions", work, image, DialogResult.Yes)
+        P.Click("mnuOptions", work, image)
         File.Delete(image)
-        Assert.Equal(logo & "|" & logo & "|True|{Width=200, Height=80}", afterBrowse)
-        Assert.Contains("Are you sure you want to delete '" & Path.GetFileName(image) & "'?", seen(2))
+        ' A file that is no image, then the stored logo itself, keep the logo.
+        Dim broken = Path.ChangeExtension(image, ".gif")
+        File.WriteAllText(broken, "no image")
+        P.Click("mnuOptions", work, broken, DialogResult.OK)
+        File.Delete(broken)
+        Assert.Equal(logo & "|" & logo & "|True|{Width=200, Height=80}", afterBrowse(1))
+        P.Click("mnuOptions", work, logo)
+        Assert.Equal(Enumerable.Repeat(afterBrowse(1), 3), afterBrowse)
+        Dim seen = P.Click("mnuOptions", Sub(f)
+                                             CType(f, frmOptions).btnClearLogoPath.PerformClick()
+                                             CType(f, frmOptions).btnCancel.PerformClick()
+                                         End Sub, DialogResult.Yes)
+        Assert.Contains("Are you sure you want to delete '" & Path.GetFileName(image) & "'?", seen(1))
         Assert.False(File.Exists(logo))
         Assert.Equal("", P.S.LogoPath)
     End Sub

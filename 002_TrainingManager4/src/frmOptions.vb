@@ -167,12 +167,6 @@ Public Class frmOptions
                         System.IO.Directory.CreateDirectory(strUserDocFolder & "\Logos")
                     End If
 
-                    ' Deletes the logo stored so far before the new one is written. The old file
-                    ' is found by taking its name from txtLogoPath and looking in the Logos
-                    ' folder. This runs before the chosen image is opened, so a file that then
-                    ' fails to load still leaves the old logo deleted and LogoPath cleared.
-                    DeleteFile(strUserDocFolder & "\Logos\" + Path.GetFileName(txtLogoPath.Text), False)
-
                     ' The chosen image is re-encoded as JPEG in memory. b is decoded from that
                     ' copy, and both the size check and the file written below use b, not the
                     ' original file.
@@ -180,6 +174,13 @@ Public Class frmOptions
                     Dim im As New Bitmap(dlg.FileName)
                     im.Save(m, System.Drawing.Imaging.ImageFormat.Jpeg)
                     Dim b As New Bitmap(m)
+                    im.Dispose()
+
+                    ' Deletes the logo stored so far before the new one is written. The old file
+                    ' is found by taking its name from txtLogoPath and looking in the Logos
+                    ' folder. This runs once the chosen image is read and closed, so a file that
+                    ' fails to load keeps the old logo, and the stored logo itself can be chosen.
+                    DeleteFile(strUserDocFolder & "\Logos\" + Path.GetFileName(txtLogoPath.Text), False)
 
                     Dim imageData As Byte() = Nothing
 
