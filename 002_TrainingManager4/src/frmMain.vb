@@ -849,23 +849,21 @@ Partial Public Class frmMain
                 SetStatus(String.Empty)
             End If
             Cursor = Cursors.Default
-            ' A declined or cancelled upgrade keeps the database open before it, if any, so the
-            ' loading picture goes and Configure Columns shows only with that database.
+            ' A declined or cancelled upgrade keeps the database open before it, if any, so
+            ' Configure Columns shows only with that database.
             CType(mnuMain.Items("mnuTools"), ToolStripMenuItem).DropDownItems("mnuConfigureColumns").Visible = Not IsNothing(Employee)
-            pbLoading.Visible = False
-            pbLoading.Dock = DockStyle.None
-            Me.pbLoading.SendToBack()
         Else
             ' The path is saved only on the TM4 branch. A declined upgrade leaves the saved path
             ' unchanged.
             SetCurrentDatabase(tmp)
             My.Settings.DatabasePath = filename
             My.Settings.Save()
-            pbLoading.Visible = False
-            pbLoading.Dock = DockStyle.None
-            Me.pbLoading.SendToBack()
-            Application.DoEvents()
         End If
+        ' The loading picture goes on either branch.
+        pbLoading.Visible = False
+        pbLoading.Dock = DockStyle.None
+        Me.pbLoading.SendToBack()
+        Application.DoEvents()
 
     End Sub
 
